@@ -1,0 +1,53 @@
+Partial Public Class frmReportMonthlyContactType
+
+    Public Sub New()
+        InitializeComponent()
+        AddHandler btnRun.Click, AddressOf btnRun_Click
+    End Sub
+
+#Region "Form Events"
+
+    Private Sub frmReportPerformanceCompare_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+
+        Me.InitSearchCriteria()
+
+        gRptFileName = "Reports\rptMonthlyContactTypeCall.rpt"
+
+        ' Runs after InitSearchCriteria, so the start picker ends up one month back, not six.
+        dtPkStartDate.Value = Today.AddMonths(-1)
+    End Sub
+
+#End Region
+
+#Region "Private Methods"
+    Private Sub InitSearchCriteria()
+        dtPkStartDate.Value = Today.AddMonths(-6)
+        dtPkEndDate.Value = Today
+
+        dtPkStartDate.Format = DateTimePickerFormat.Custom
+        dtPkStartDate.CustomFormat = "MMMM yyyy"
+
+        dtPkEndDate.Format = DateTimePickerFormat.Custom
+        dtPkEndDate.CustomFormat = "MMMM yyyy"
+    End Sub
+    Private Function ValidateInput() As Boolean
+        Dim blValidInput As Boolean = True
+        Dim tsStartEndDateDiff As New TimeSpan
+
+        ' Positive only when start is later than end, and equal values pass. Time of day still
+        ' counts, though the format hides it. On rejection both pickers return to today.
+        tsStartEndDateDiff = dtPkStartDate.Value.Subtract(dtPkEndDate.Value)
+
+        If tsStartEndDateDiff.TotalHours > 0 Then
+            blValidInput = False
+            MsgBox("Start Date can not be greater than End Date!", MsgBoxStyle.Critical, "Invalid Date")
+
+            dtPkStartDate.Value = Today
+            dtPkEndDate.Value = Today
+        End If
+
+        Return blValidInput
+    End Function
+
+#End Region
+End Class

@@ -1,0 +1,48 @@
+Imports System.IO
+Imports PhoneMonitoringBF
+Imports System.Configuration
+
+Module mdlLogging
+    Dim strCnn = System.Configuration.ConfigurationManager.AppSettings("ConnectionString")
+
+    Sub LogErr(ByVal strDescription As String)
+
+        Dim tx As New PhoneMonitoringBF.DeklaritTransaction
+        Dim ds As New PhoneMonitoringBF.xErrorLoggingDataSet
+        Dim xErrorLoggingDataAdapter As New xErrorLoggingDataAdapter
+        Dim blnResult As Boolean
+
+        Try
+            ds.xErrorLogging.AddxErrorLoggingRow(strDescription, Now, gUserID)
+            xErrorLoggingDataAdapter.Update(ds)
+            tx.Commit()
+            blnResult = True
+
+        Catch ex As Exception
+            blnResult = False
+        Finally
+            ds.Dispose()
+            tx.Dispose()
+        End Try
+
+    End Sub
+
+    Sub ExceptionHandler(ByVal strDescription As String)
+
+        WriteLogFile(strDescription)
+
+    End Sub
+
+    Private Sub WriteLogFile(ByVal strDescription As String)
+        Dim strErrFilePath As String = Application.StartupPath & "\Log.txt"
+
+        Using strWriter As New StreamWriter(strErrFilePath, True)
+            strWriter.WriteLine("Logged - " & Now)
+            strWriter.WriteLine("")
+            strWriter.WriteLine(strDescription)
+            strWriter.WriteLine("--------------------------------------------")
+            strWriter.Close()
+        End Using
+    End Sub
+
+End Module

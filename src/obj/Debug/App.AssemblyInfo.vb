@@ -17,7 +17,7 @@ Imports System.Reflection
  Assembly: System.Reflection.AssemblyCopyrightAttribute("Copyright 2026"),  _
  Assembly: System.Reflection.AssemblyDescriptionAttribute("Logs phone calls taken for client companies."),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0.0+a1a13c7dbf1cab4e89b966cbb26a95289e355227"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0.0+76d804e883683dc56515330a0eda1cedc143232c"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("Cyrofen Messaging System"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("Cyrofen Messaging System"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 

@@ -276,4 +276,35 @@ Partial Module clsDatabaseFunctions
     End Function
 #End Region
 
+#Region "Lists for combos"
+    ''' <summary>Active users: (UserID, UserName).</summary>
+    Public Function UsersGetDataset() As DataSet
+        Return DbDataset("SELECT [UserID], [UserName] FROM [xUsers] WHERE [UserIsActive] = 1 ORDER BY [UserName]")
+    End Function
+
+    ''' <summary>Companies of one company type by its description ("Customer", "TradingAs", ...): (CompanyID, CompanyName).</summary>
+    Public Function CompaniesGetDataset(ByVal strCompanyType As String) As DataSet
+        Return DbDataset("SELECT c.[CompanyID], c.[CompanyName] FROM [xCompanies] c INNER JOIN [xCompanyType] t ON t.[CompanyTypeID] = c.[CompanyTypeID] WHERE t.[CompanyTypeDescription] = @p0 ORDER BY c.[CompanyName]", strCompanyType)
+    End Function
+
+    ''' <summary>The contacts of a company: (ContactID, ContactName).</summary>
+    Public Function ContactsGetDataset(ByVal lngCompanyID As Long) As DataSet
+        Return DbDataset("SELECT [ContactID], [ContactFirstName] AS [ContactName] FROM [xContacts] WHERE [CompanyID] = @p0 ORDER BY [ContactFirstName]", lngCompanyID)
+    End Function
+
+    ''' <summary>The trade-as links with the client company's name: (CompanyTradeAsID, CompanyName).</summary>
+    Public Function CompanyTradeAsGetDataset() As DataSet
+        Return DbDataset("SELECT ta.[CompanyTradeAsID], c.[CompanyName] FROM [xCompanyTradeAs] ta INNER JOIN [xCompanies] c ON c.[CompanyID] = ta.[TradeAsID] ORDER BY c.[CompanyName]")
+    End Function
+
+    ''' <summary>Every row of one call attribute table ("CallStatus", "CallPriority", "CallReferral" or "CallEnquiryType"): (ID, name).</summary>
+    Public Function CallAttributeGetDataset(ByVal strTable As String) As DataSet
+        Select Case strTable
+            Case "CallStatus", "CallPriority", "CallReferral", "CallEnquiryType"
+                Return DbDataset("SELECT * FROM [" & strTable & "] ORDER BY 1")
+        End Select
+        Throw New ArgumentException("Unknown call attribute: " & strTable)
+    End Function
+#End Region
+
 End Module

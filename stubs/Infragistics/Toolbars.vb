@@ -1,0 +1,205 @@
+' Stand-in for the Infragistics.Win.UltraWinToolbars namespace of the Infragistics WinForms
+' controls: UltraToolbarsManager with its Tools (ButtonTool, PopupMenuTool) and the dock areas
+' the designer creates (plain controls docked at their edge). PopupMenuTool.ShowPopup shows a
+' context menu of its tools' captions, a separator before each tool whose
+' InstanceProps.IsFirstInGroup is set, and a click raises the manager's ToolClick with that tool
+' (e.Tool.Key). Written from the program's callers.
+
+Imports System.ComponentModel
+Imports Infragistics.Win
+
+Namespace Infragistics.Win.UltraWinToolbars
+
+    Public Enum DockedPosition
+        Top = 0
+        Bottom = 1
+        Left = 2
+        Right = 3
+    End Enum
+
+    Public Enum MenuAnimationStyle
+        [Default] = 0
+        None = 1
+        Slide = 2
+        Unfold = 3
+        Fade = 4
+    End Enum
+
+    ''' <summary>Settings shared by every instance of a tool (the one in the manager and those in menus).</summary>
+    Public Class SharedProps
+        Public Property Caption As String = ""
+    End Class
+
+    ''' <summary>Settings of one instance of a tool in a menu.</summary>
+    Public Class InstanceProps
+        Public Property IsFirstInGroup As Boolean
+    End Class
+
+    Public MustInherit Class ToolBase
+        Friend Manager As UltraToolbarsManager
+
+        Protected Sub New(ByVal key As String)
+            Me.Key = key
+            SharedProps = New SharedProps With {.Caption = key}
+        End Sub
+
+        Public ReadOnly Property Key As String
+        Public Property SharedProps As SharedProps
+        Public ReadOnly Property InstanceProps As New InstanceProps
+    End Class
+
+    Public Class ButtonTool
+        Inherits ToolBase
+        Public Sub New(ByVal key As String)
+            MyBase.New(key)
+        End Sub
+    End Class
+
+    Public Class ToolsCollection
+        Implements IEnumerable
+        Private ReadOnly _tools As New List(Of ToolBase)
+        Private ReadOnly _manager As UltraToolbarsManager
+        Private ReadOnly _owner As PopupMenuTool
+
+        Friend Sub New(ByVal manager As UltraToolbarsManager, ByVal owner As PopupMenuTool)
+            _manager = manager
+            _owner = owner
+        End Sub
+
+        Public Sub Add(ByVal tool As ToolBase)
+            tool.Manager = _manager
+            If TypeOf tool Is PopupMenuTool Then CType(tool, PopupMenuTool).Tools.Attach(_manager)
+            _tools.Add(tool)
+        End Sub
+
+        Public Sub AddRange(ByVal tools As ToolBase())
+            For Each t As ToolBase In tools
+                Add(t)
+            Next
+        End Sub
+
+        ''' <summary>Adds instances of the manager's tools with these keys (menus only).</summary>
+        Public Sub AddToolRange(ByVal keys As String())
+            Dim root As UltraToolbarsManager = If(_manager, _owner.Manager)
+            For Each key As String In keys
+                Dim source As ToolBase = root.Tools(key)
+                Dim instance As New ButtonTool(key) With {.SharedProps = source.SharedProps}
+                instance.Manager = root
+                _tools.Add(instance)
+            Next
+        End Sub
+
+        Friend Sub Attach(ByVal manager As UltraToolbarsManager)
+            For Each t As ToolBase In _tools
+                t.Manager = manager
+            Next
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return _tools.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As ToolBase
+            Get
+                Return _tools(index)
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal key As String) As ToolBase
+            Get
+                Dim found As ToolBase = _tools.Find(Function(t) t.Key = key)
+                If found Is Nothing Then Throw New ArgumentException("Key not found: " & key, "key")
+                Return found
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _tools.GetEnumerator()
+        End Function
+    End Class
+
+    Public Class PopupMenuTool
+        Inherits ToolBase
+
+        Public Sub New(ByVal key As String)
+            MyBase.New(key)
+            Tools = New ToolsCollection(Nothing, Me)
+        End Sub
+
+        Public ReadOnly Property Tools As ToolsCollection
+
+        ''' <summary>Shows the menu at a screen point; owner is the window it belongs to.</summary>
+        Public Sub ShowPopup(ByVal location As Point, ByVal owner As Control)
+            Dim menu As New ContextMenuStrip
+            For Each t As ToolBase In Tools
+                Dim tool As ToolBase = t
+                If t.InstanceProps.IsFirstInGroup AndAlso menu.Items.Count > 0 Then menu.Items.Add(New ToolStripSeparator)
+                Dim mi As New ToolStripMenuItem(t.SharedProps.Caption) With {.Name = t.Key}
+                AddHandler mi.Click, Sub() tool.Manager.OnToolClick(New ToolClickEventArgs(tool))
+                menu.Items.Add(mi)
+            Next
+            AddHandler menu.Closed, Sub() menu.BeginInvoke(New MethodInvoker(AddressOf menu.Dispose))
+            menu.Show(location)
+        End Sub
+    End Class
+
+    Public Class ToolClickEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal tool As ToolBase)
+            Me.Tool = tool
+        End Sub
+        Public ReadOnly Property Tool As ToolBase
+    End Class
+
+    Public Class UltraToolbarsManager
+        Inherits Component
+        Implements ISupportInitialize
+
+        Public Sub New()
+            Tools = New ToolsCollection(Me, Nothing)
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            Me.New()
+            container.Add(Me)
+        End Sub
+
+        Public ReadOnly Property Tools As ToolsCollection
+        Public Property DesignerFlags As Integer
+        Public Property DockWithinContainer As Control
+        Public Property DockWithinContainerBaseType As Type
+        Public Property MenuAnimationStyle As MenuAnimationStyle
+
+        Public Event ToolClick As EventHandler(Of ToolClickEventArgs)
+
+        Friend Sub OnToolClick(ByVal e As ToolClickEventArgs)
+            RaiseEvent ToolClick(Me, e)
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+    ''' <summary>An edge of the form where toolbars would dock; docked there, empty.</summary>
+    Public Class UltraToolbarsDockArea
+        Inherits Control
+        Private _position As DockedPosition
+
+        Public Property ToolbarsManager As UltraToolbarsManager
+
+        Public Property DockedPosition As DockedPosition
+            Get
+                Return _position
+            End Get
+            Set(ByVal value As DockedPosition)
+                _position = value
+                Dock = CType([Enum].Parse(GetType(DockStyle), value.ToString()), DockStyle)
+            End Set
+        End Property
+    End Class
+
+End Namespace

@@ -719,6 +719,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Private _dataSource As Object
         Private _appearance As Appearance
+        Private _binding As Boolean
 
         Public Event InitializeLayout As EventHandler(Of InitializeLayoutEventArgs)
         Public Event ValueChanged As EventHandler
@@ -757,13 +758,18 @@ Namespace Infragistics.Win.UltraWinGrid
             If _dataSource Is Nothing Then list = Nothing
             Dim valueMember As String = Me.ValueMember
             Dim displayMember As String = Me.DisplayMember
-            MyBase.DataSource = Nothing
-            MyBase.DataSource = list
-            If list IsNot Nothing Then
-                If displayMember <> "" Then Me.DisplayMember = displayMember
-                If valueMember <> "" Then Me.ValueMember = valueMember
-            End If
-            SelectedIndex = -1
+            _binding = True
+            Try
+                MyBase.DataSource = Nothing
+                MyBase.DataSource = list
+                If list IsNot Nothing Then
+                    If displayMember <> "" Then Me.DisplayMember = displayMember
+                    If valueMember <> "" Then Me.ValueMember = valueMember
+                End If
+                SelectedIndex = -1
+            Finally
+                _binding = False
+            End Try
             RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(DisplayLayout))
         End Sub
 
@@ -790,7 +796,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
-            RaiseEvent ValueChanged(Me, EventArgs.Empty)
+            If Not _binding Then RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

@@ -141,14 +141,14 @@ Module mdlStartUpCheckFirstTimeRun
         Dim arrFiles As String()
         Dim CnnStr As String
         Dim strSQLScript As String = ""
-        CnnStr = "Data Source=" & System.Environment.MachineName & "\SQLEXPRESS;Initial Catalog=master;Persist Security Info=True;User ID=sa;Password=CHANGE_ME"
+        CnnStr = "Data Source=.\SQLEXPRESS;Initial Catalog=master;Persist Security Info=True;User ID=sa;Password=CHANGE_ME"
 
         Try
             arrFiles = IO.Directory.GetFiles(Application.StartupPath & "\SQL Scripts")
 
             If arrFiles.Count > 0 Then
                 For i = 0 To arrFiles.Count - 1
-                    If arrFiles(i).Contains("1") Then
+                    If IO.Path.GetFileName(arrFiles(i)).Contains("1") Then
                         strSQLScript = GetFileContents(arrFiles(i))
 
                         If strSQLScript.Length > 0 Then
@@ -199,7 +199,7 @@ Module mdlStartUpCheckFirstTimeRun
 
             If arrFiles.Count > 0 Then
                 For i = 0 To arrFiles.Count - 1
-                    If arrFiles(i).Contains("1") Then
+                    If IO.Path.GetFileName(arrFiles(i)).Contains("1") Then
                         strSQLScript = GetFileContents(arrFiles(i))
 
                         If strSQLScript.Length > 0 Then
@@ -236,7 +236,7 @@ Module mdlStartUpCheckFirstTimeRun
         Dim CnnStr As String
         Dim strSQLScript As String = ""
 
-        CnnStr = "Data Source=" & System.Environment.MachineName & "\SQLEXPRESS;Initial Catalog=" & gStrDatabaseName & ";Persist Security Info=True;User ID=sa;Password=CHANGE_ME"
+        CnnStr = "Data Source=.\SQLEXPRESS;Initial Catalog=" & gStrDatabaseName & ";Persist Security Info=True;User ID=sa;Password=CHANGE_ME"
 
         Try
             arrFiles = IO.Directory.GetFiles(Application.StartupPath & "\SQL Scripts")

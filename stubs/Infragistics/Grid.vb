@@ -169,7 +169,10 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(ByVal value As Boolean)
                 _hidden = value
-                If GridColumn IsNot Nothing Then GridColumn.Visible = Not value
+                If GridColumn IsNot Nothing Then
+                    GridColumn.Visible = Not value
+                    UltraGridLayout.Refit(GridColumn.DataGridView)
+                End If
             End Set
         End Property
 
@@ -181,7 +184,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 _width = value
                 If GridColumn IsNot Nothing Then
                     GridColumn.Width = value
-                    GridColumn.FillWeight = Math.Max(1, value)
+                    UltraGridLayout.Refit(GridColumn.DataGridView)
                 End If
             End Set
         End Property
@@ -355,18 +358,20 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property ScrollStyle As ScrollStyle
         Public Property ViewStyleBand As ViewStyleBand
 
-        ''' <summary>ResizeAllColumns fits the columns to the grid's width, in the ratio of their widths.</summary>
+        ''' <summary>ResizeAllColumns fits the visible columns to the grid's width, in the ratio of their widths.</summary>
         Public Property AutoFitStyle As AutoFitStyle
             Get
                 Return _autoFitStyle
             End Get
             Set(ByVal value As AutoFitStyle)
                 _autoFitStyle = value
-                If _grid IsNot Nothing Then
-                    _grid.AutoSizeColumnsMode = If(value = AutoFitStyle.ResizeAllColumns, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
-                End If
+                Refit(_grid)
             End Set
         End Property
+
+        Friend Shared Sub Refit(ByVal grid As DataGridView)
+            If TypeOf grid Is UltraGrid Then CType(grid, UltraGrid).FitColumns()
+        End Sub
 
         ''' <summary>Reads the columns of a data source into band 0 (and the grid, if any); returns the rows.</summary>
         Friend Function LoadColumns(ByVal dataSource As Object) As IList
@@ -650,6 +655,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 _binding = False
             End Try
             RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(DisplayLayout))
+            FitColumns()
         End Sub
 
         Friend ReadOnly Property BaseRows As DataGridViewRowCollection
@@ -683,6 +689,26 @@ Namespace Infragistics.Win.UltraWinGrid
                 End If
             End Set
         End Property
+
+        ''' <summary>With AutoFitStyle ResizeAllColumns, shares the width among the visible columns.</summary>
+        Friend Sub FitColumns()
+            If DisplayLayout.AutoFitStyle <> AutoFitStyle.ResizeAllColumns Then Return
+            Dim cols As List(Of UltraGridColumn) = DisplayLayout.Bands(0).Columns.Items.FindAll(Function(c) Not c.Hidden)
+            Dim total As Integer = cols.Sum(Function(c) Math.Max(1, c.Width))
+            Dim room As Integer = ClientSize.Width - 2 - If(RowHeadersVisible, RowHeadersWidth, 0) - If(VerticalScrollBar.Visible, VerticalScrollBar.Width, 0)
+            If cols.Count = 0 OrElse room <= cols.Count * 5 Then Return
+            Dim left As Integer = room
+            For i As Integer = 0 To cols.Count - 1
+                Dim w As Integer = If(i = cols.Count - 1, left, CInt(room * CLng(Math.Max(1, cols(i).Width)) \ total))
+                cols(i).GridColumn.Width = Math.Max(5, w)
+                left -= w
+            Next
+        End Sub
+
+        Protected Overrides Sub OnResize(ByVal e As EventArgs)
+            MyBase.OnResize(e)
+            FitColumns()
+        End Sub
 
         Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
             MyBase.OnCurrentCellChanged(e)

@@ -32,17 +32,6 @@ Namespace Infragistics.Win.UltraWinEditors
     Public Class UltraDateTimeEditor
         Inherits DateTimePicker
         Implements ISupportInitialize
-        Private _appearance As Appearance
-
-        Public Property Appearance As Appearance
-            Get
-                If _appearance Is Nothing Then _appearance = Infragistics.Win.Appearance.Link(Nothing, Nothing, Me)
-                Return _appearance
-            End Get
-            Set(ByVal value As Appearance)
-                _appearance = Infragistics.Win.Appearance.Link(_appearance, value, Me)
-            End Set
-        End Property
 
         ''' <summary>The chosen date as an Object (a Date); a Date or a date text sets it.</summary>
         Public Shadows Property Value As Object

@@ -10,27 +10,16 @@ Imports Infragistics.Win
 Namespace Infragistics.Win.UltraWinExplorerBar
 
     Public Enum UltraExplorerBarStyle
-        ExplorerBar = 0
-        Listbar = 1
-        OutlookNavigationPane = 2
-        Toolbox = 3
+        ExplorerBar
+        Listbar
     End Enum
 
     Public Enum GroupStyle
-        [Default] = 0
-        LargeImages = 1
-        SmallImages = 2
-        LargeImagesWithText = 3
-        SmallImagesWithText = 4
-        LargeImagesWithTextBelow = 5
-        ControlContainer = 6
+        [Default]
     End Enum
 
     Public Enum ItemStyle
-        [Default] = 0
-        Button = 1
-        StateButton = 2
-        Label = 3
+        [Default]
     End Enum
 
     Public Class ItemEventArgs
@@ -58,109 +47,24 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         Public Property Style As GroupStyle
     End Class
 
+    ''' <summary>An item; its settings are read when the bar lays its buttons out.</summary>
     Public Class UltraExplorerBarItem
-        Private _text As String = ""
-        Private _visible As Boolean = True
-        Friend Group As UltraExplorerBarGroup
-
         Public Property Key As String = ""
+        Public Property Text As String = ""
+        Public Property Visible As Boolean = True
         Public Property ToolTipText As String = ""
         Public ReadOnly Property Settings As New UltraExplorerBarItemSettings
-
-        Public Property Text As String
-            Get
-                Return _text
-            End Get
-            Set(ByVal value As String)
-                _text = value
-                Changed()
-            End Set
-        End Property
-
-        Public Property Visible As Boolean
-            Get
-                Return _visible
-            End Get
-            Set(ByVal value As Boolean)
-                _visible = value
-                Changed()
-            End Set
-        End Property
-
-        Private Sub Changed()
-            If Group IsNot Nothing AndAlso Group.Bar IsNot Nothing Then Group.Bar.Rebuild()
-        End Sub
-    End Class
-
-    Public Class UltraExplorerBarItemsCollection
-        Implements IEnumerable
-        Private ReadOnly _group As UltraExplorerBarGroup
-        Private ReadOnly _items As New List(Of UltraExplorerBarItem)
-
-        Friend Sub New(ByVal group As UltraExplorerBarGroup)
-            _group = group
-        End Sub
-
-        Public Sub Add(ByVal item As UltraExplorerBarItem)
-            item.Group = _group
-            _items.Add(item)
-            If _group.Bar IsNot Nothing Then _group.Bar.Rebuild()
-        End Sub
-
-        Public Sub AddRange(ByVal items As UltraExplorerBarItem())
-            For Each i As UltraExplorerBarItem In items
-                Add(i)
-            Next
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _items.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraExplorerBarItem
-            Get
-                Return _items(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraExplorerBarItem
-            Get
-                Dim found As UltraExplorerBarItem = _items.Find(Function(i) i.Key = key)
-                If found Is Nothing Then Throw New ArgumentException("Key not found: " & key, "key")
-                Return found
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _items.GetEnumerator()
-        End Function
     End Class
 
     Public Class UltraExplorerBarGroup
-        Private _text As String = ""
         Private _visible As Boolean = True
         Friend Bar As UltraExplorerBar
         Friend IsSelected As Boolean
 
-        Public Sub New()
-            Items = New UltraExplorerBarItemsCollection(Me)
-        End Sub
-
         Public Property Key As String = ""
-        Public ReadOnly Property Items As UltraExplorerBarItemsCollection
+        Public Property Text As String = ""
+        Public ReadOnly Property Items As New KeyedList(Of UltraExplorerBarItem)(Function(i) i.Key)
         Public ReadOnly Property ItemSettings As New UltraExplorerBarItemSettings
-
-        Public Property Text As String
-            Get
-                Return _text
-            End Get
-            Set(ByVal value As String)
-                _text = value
-                If Bar IsNot Nothing Then Bar.Rebuild()
-            End Set
-        End Property
 
         ''' <summary>False hides the group's header and items.</summary>
         Public Property Visible As Boolean
@@ -190,52 +94,6 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         End Property
     End Class
 
-    Public Class UltraExplorerBarGroupsCollection
-        Implements IEnumerable
-        Private ReadOnly _bar As UltraExplorerBar
-        Private ReadOnly _groups As New List(Of UltraExplorerBarGroup)
-
-        Friend Sub New(ByVal bar As UltraExplorerBar)
-            _bar = bar
-        End Sub
-
-        Public Sub Add(ByVal group As UltraExplorerBarGroup)
-            group.Bar = _bar
-            _groups.Add(group)
-            _bar.Rebuild()
-        End Sub
-
-        Public Sub AddRange(ByVal groups As UltraExplorerBarGroup())
-            For Each g As UltraExplorerBarGroup In groups
-                Add(g)
-            Next
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _groups.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraExplorerBarGroup
-            Get
-                Return _groups(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraExplorerBarGroup
-            Get
-                Dim found As UltraExplorerBarGroup = _groups.Find(Function(g) g.Key = key)
-                If found Is Nothing Then Throw New ArgumentException("Key not found: " & key, "key")
-                Return found
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _groups.GetEnumerator()
-        End Function
-    End Class
-
     Public Class UltraExplorerBar
         Inherits Panel
         Implements ISupportInitialize
@@ -247,18 +105,20 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         Public Event ItemClick As EventHandler(Of ItemEventArgs)
 
         Public Sub New()
-            Groups = New UltraExplorerBarGroupsCollection(Me)
+            Groups = New KeyedList(Of UltraExplorerBarGroup)(Function(g) g.Key, Sub(g)
+                                                                                  g.Bar = Me
+                                                                                  Rebuild()
+                                                                              End Sub)
             AutoScroll = True
             BackColor = SystemColors.Window
         End Sub
 
-        Public ReadOnly Property Groups As UltraExplorerBarGroupsCollection
+        Public ReadOnly Property Groups As KeyedList(Of UltraExplorerBarGroup)
         Public ReadOnly Property GroupSettings As New UltraExplorerBarGroupSettings
         Public Property ImageSizeLarge As Size = New Size(32, 32)
         Public Property Style As UltraExplorerBarStyle
         Public Property UseOsThemes As DefaultableBoolean
 
-        ''' <summary>The group whose items show: the selected visible one, else the first visible one.</summary>
         Private Function ShownGroup() As UltraExplorerBarGroup
             Dim first As UltraExplorerBarGroup = Nothing
             For Each g As UltraExplorerBarGroup In Groups

@@ -7,9 +7,11 @@
 ' objects (each public readable property becomes a column). The grid copies the rows into its
 ' own cells; each row keeps its source item (ListObject), and a cell changed in the grid or
 ' through Cells(key).Value is written back to that item (DataRow column or settable property).
-' After each binding InitializeLayout is raised; AfterRowActivate is raised whenever the active
-' (current) row changes to a row. A column key that is not there throws. Rows are selected as
-' whole rows, several at a time with Ctrl/Shift (Selected.Rows).
+' Setting DataSource or calling DataBind reads the source again and raises InitializeLayout;
+' AfterRowActivate is raised whenever the active (current) row changes to a row. A column or
+' cell key that is not there throws. Rows are selected as whole rows, several at a time with
+' Ctrl/Shift (Selected.Rows). AutoFitStyle ResizeAllColumns shares the grid's width among the
+' visible columns in the ratio of their Width.
 
 Imports System.ComponentModel
 Imports Infragistics.Win
@@ -17,47 +19,35 @@ Imports Infragistics.Win
 Namespace Infragistics.Win.UltraWinGrid
 
     Public Enum AutoFitStyle
-        None = 0
-        ResizeAllColumns = 1
-        ExtendLastColumn = 2
+        None
+        ResizeAllColumns
     End Enum
 
     Public Enum CellClickAction
-        [Default] = 0
-        Edit = 1
-        EditAndSelectText = 2
-        RowSelect = 3
-        CellSelect = 4
-    End Enum
-
-    Public Enum Activation
-        AllowEdit = 0
-        ActivateOnly = 1
-        NoEdit = 2
-        Disabled = 3
+        [Default]
+        EditAndSelectText
+        RowSelect
+        CellSelect
     End Enum
 
     Public Enum HeaderClickAction
-        [Default] = 0
-        [Select] = 1
-        SortSingle = 2
-        SortMulti = 3
+        [Default]
+        SortMulti
     End Enum
 
     Public Enum ScrollBounds
-        ScrollToLastItem = 0
-        ScrollToFill = 1
+        ScrollToLastItem
+        ScrollToFill
     End Enum
 
     Public Enum ScrollStyle
-        Deferred = 0
-        Immediate = 1
+        Deferred
+        Immediate
     End Enum
 
     Public Enum ViewStyleBand
-        Vertical = 0
-        Horizontal = 1
-        OutlookGroupBy = 2
+        Vertical
+        OutlookGroupBy
     End Enum
 
     Public Class InitializeLayoutEventArgs
@@ -68,14 +58,13 @@ Namespace Infragistics.Win.UltraWinGrid
         Public ReadOnly Property Layout As UltraGridLayout
     End Class
 
-    ''' <summary>Pattern enumerator over a snapshot of items (MoveNext, Current).</summary>
+    ''' <summary>Enumerates a snapshot of items (MoveNext, Current).</summary>
     Public Class ListEnumerator(Of T)
-        Implements IEnumerator
         Private ReadOnly _items As List(Of T)
         Private _pos As Integer = -1
 
-        Friend Sub New(ByVal items As IEnumerable(Of T))
-            _items = New List(Of T)(items)
+        Friend Sub New(ByVal items As IEnumerable)
+            _items = items.Cast(Of T)().ToList()
         End Sub
 
         Public ReadOnly Property Current As T
@@ -84,39 +73,29 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Private ReadOnly Property CurrentObject As Object Implements IEnumerator.Current
-            Get
-                Return _items(_pos)
-            End Get
-        End Property
-
-        Public Function MoveNext() As Boolean Implements IEnumerator.MoveNext
+        Public Function MoveNext() As Boolean
             _pos += 1
             Return _pos < _items.Count
         End Function
-
-        Public Sub Reset() Implements IEnumerator.Reset
-            _pos = -1
-        End Sub
     End Class
 
     Public Class ColumnEnumerator
         Inherits ListEnumerator(Of UltraGridColumn)
-        Friend Sub New(ByVal items As IEnumerable(Of UltraGridColumn))
+        Friend Sub New(ByVal items As IEnumerable)
             MyBase.New(items)
         End Sub
     End Class
 
     Public Class BandEnumerator
         Inherits ListEnumerator(Of UltraGridBand)
-        Friend Sub New(ByVal items As IEnumerable(Of UltraGridBand))
+        Friend Sub New(ByVal items As IEnumerable)
             MyBase.New(items)
         End Sub
     End Class
 
     Public Class RowEnumerator
         Inherits ListEnumerator(Of UltraGridRow)
-        Friend Sub New(ByVal items As IEnumerable(Of UltraGridRow))
+        Friend Sub New(ByVal items As IEnumerable)
             MyBase.New(items)
         End Sub
     End Class
@@ -141,27 +120,22 @@ Namespace Infragistics.Win.UltraWinGrid
         End Property
     End Class
 
-    ''' <summary>A column of a band; on a grid its settings reach the DataGridView column.</summary>
     Public Class UltraGridColumn
         Friend ReadOnly GridColumn As DataGridViewColumn
         Friend ReadOnly Prop As PropertyDescriptor
         Private _hidden As Boolean
         Private _width As Integer = 100
         Private _format As String = ""
-        Private _activation As Activation = Activation.AllowEdit
 
-        Friend Sub New(ByVal key As String, ByVal index As Integer, ByVal prop As PropertyDescriptor, ByVal gridColumn As DataGridViewColumn)
-            Me.Key = key
-            Me.Index = index
+        Friend Sub New(ByVal prop As PropertyDescriptor, ByVal gridColumn As DataGridViewColumn)
+            Key = prop.Name
             Me.Prop = prop
             Me.GridColumn = gridColumn
             Header = New ColumnHeader(Me)
         End Sub
 
         Public ReadOnly Property Key As String
-        Public ReadOnly Property Index As Integer
         Public ReadOnly Property Header As ColumnHeader
-        Public Property CellClickAction As CellClickAction
 
         Public Property Hidden As Boolean
             Get
@@ -169,10 +143,9 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(ByVal value As Boolean)
                 _hidden = value
-                If GridColumn IsNot Nothing Then
-                    GridColumn.Visible = Not value
-                    UltraGridLayout.Refit(GridColumn.DataGridView)
-                End If
+                If GridColumn Is Nothing Then Return
+                GridColumn.Visible = Not value
+                UltraGridLayout.Refit(GridColumn.DataGridView)
             End Set
         End Property
 
@@ -182,10 +155,9 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(ByVal value As Integer)
                 _width = value
-                If GridColumn IsNot Nothing Then
-                    GridColumn.Width = value
-                    UltraGridLayout.Refit(GridColumn.DataGridView)
-                End If
+                If GridColumn Is Nothing Then Return
+                GridColumn.Width = value
+                UltraGridLayout.Refit(GridColumn.DataGridView)
             End Set
         End Property
 
@@ -199,84 +171,30 @@ Namespace Infragistics.Win.UltraWinGrid
                 If GridColumn IsNot Nothing Then GridColumn.DefaultCellStyle.Format = value
             End Set
         End Property
-
-        Public Property CellActivation As Activation
-            Get
-                Return _activation
-            End Get
-            Set(ByVal value As Activation)
-                _activation = value
-                If GridColumn IsNot Nothing Then GridColumn.ReadOnly = (value <> Activation.AllowEdit) OrElse (Prop IsNot Nothing AndAlso Prop.IsReadOnly)
-            End Set
-        End Property
     End Class
 
     Public Class ColumnsCollection
-        Implements IEnumerable
-        Friend ReadOnly Items As New List(Of UltraGridColumn)
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Items.Count
-            End Get
-        End Property
-
-        ''' <summary>The column with this key; throws when there is none.</summary>
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraGridColumn
-            Get
-                For Each c As UltraGridColumn In Items
-                    If String.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase) Then Return c
-                Next
-                Throw New ArgumentException("Key not found: " & key, "key")
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraGridColumn
-            Get
-                Return Items(index)
-            End Get
-        End Property
-
-        Public Function Exists(ByVal key As String) As Boolean
-            Return Items.Exists(Function(c) String.Equals(c.Key, key, StringComparison.OrdinalIgnoreCase))
-        End Function
-
-        Public Function GetEnumerator() As ColumnEnumerator
+        Inherits KeyedList(Of UltraGridColumn)
+        Friend Sub New()
+            MyBase.New(Function(c) c.Key)
+        End Sub
+        Public Shadows Function GetEnumerator() As ColumnEnumerator
             Return New ColumnEnumerator(Items)
-        End Function
-
-        Private Function GetEnumeratorObject() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
         End Function
     End Class
 
     Public Class UltraGridBand
         Public ReadOnly Property Columns As New ColumnsCollection
-        Public ReadOnly Property Index As Integer
     End Class
 
     Public Class BandsCollection
-        Implements IEnumerable
-        Friend ReadOnly Items As New List(Of UltraGridBand) From {New UltraGridBand}
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Items.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraGridBand
-            Get
-                Return Items(index)
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As BandEnumerator
+        Inherits KeyedList(Of UltraGridBand)
+        Friend Sub New()
+            MyBase.New(Function(b) "")
+            Add(New UltraGridBand)
+        End Sub
+        Public Shadows Function GetEnumerator() As BandEnumerator
             Return New BandEnumerator(Items)
-        End Function
-
-        Private Function GetEnumeratorObject() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
         End Function
     End Class
 
@@ -289,7 +207,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
     ''' <summary>
     ''' Defaults for the grid's parts. CellClickAction RowSelect or CellSelect makes the grid
-    ''' read-only, and RowSelectors shows or hides the row selector buttons; the rest is kept only.
+    ''' read-only, and RowSelectors False hides the row selectors; the rest is kept only.
     ''' </summary>
     Public Class UltraGridOverride
         Private ReadOnly _grid As DataGridView
@@ -335,7 +253,6 @@ Namespace Infragistics.Win.UltraWinGrid
         End Property
     End Class
 
-    ''' <summary>The layout of a grid or combo: its bands and the settings the designers make.</summary>
     Public Class UltraGridLayout
         Private ReadOnly _grid As DataGridView
         Private _autoFitStyle As AutoFitStyle
@@ -348,7 +265,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Public ReadOnly Property Bands As New BandsCollection
         Public ReadOnly Property Override As UltraGridOverride
         Public ReadOnly Property GroupByBox As New GroupByBox
-        Public ReadOnly Property Appearances As New AppearancesCollection
+        Public ReadOnly Property Appearances As New List(Of Appearance)
         Public Property Appearance As New Appearance
         Public Property BorderStyle As UIElementBorderStyle
         Public Property CaptionVisible As DefaultableBoolean
@@ -358,7 +275,6 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property ScrollStyle As ScrollStyle
         Public Property ViewStyleBand As ViewStyleBand
 
-        ''' <summary>ResizeAllColumns fits the visible columns to the grid's width, in the ratio of their widths.</summary>
         Public Property AutoFitStyle As AutoFitStyle
             Get
                 Return _autoFitStyle
@@ -373,17 +289,20 @@ Namespace Infragistics.Win.UltraWinGrid
             If TypeOf grid Is UltraGrid Then CType(grid, UltraGrid).FitColumns()
         End Sub
 
-        ''' <summary>Reads the columns of a data source into band 0 (and the grid, if any); returns the rows.</summary>
-        Friend Function LoadColumns(ByVal dataSource As Object) As IList
-            Dim band As UltraGridBand = Bands(0)
-            band.Columns.Items.Clear()
-            Dim list As IList = DataBinding.ToList(dataSource)
+        ''' <summary>Reads the columns of a data source into band 0 (and the grid, if any); returns the items.</summary>
+        Friend Function LoadColumns(ByVal source As Object) As IList
+            Dim cols As ColumnsCollection = Bands(0).Columns
+            cols.Items.Clear()
+            If TypeOf source Is DataSet Then source = If(CType(source, DataSet).Tables.Count = 0, Nothing, CType(source, DataSet).Tables(0))
+            If TypeOf source Is IListSource Then source = CType(source, IListSource).GetList()
+            Dim list As IList = TryCast(source, IList)
+            If list Is Nothing AndAlso TypeOf source Is IEnumerable Then list = CType(source, IEnumerable).Cast(Of Object)().ToList()
             If list Is Nothing Then Return New ArrayList
-            For Each p As PropertyDescriptor In DataBinding.ItemProperties(list)
+            For Each p As PropertyDescriptor In ItemProperties(list)
                 Dim gc As DataGridViewColumn = Nothing
                 If _grid IsNot Nothing Then
                     Dim t As Type = If(Nullable.GetUnderlyingType(p.PropertyType), p.PropertyType)
-                    If t Is GetType(Boolean) Then gc = New DataGridViewCheckBoxColumn Else gc = New DataGridViewTextBoxColumn
+                    gc = If(t Is GetType(Boolean), New DataGridViewCheckBoxColumn, CType(New DataGridViewTextBoxColumn, DataGridViewColumn))
                     gc.Name = p.Name
                     gc.HeaderText = p.Name
                     gc.ValueType = t
@@ -391,26 +310,12 @@ Namespace Infragistics.Win.UltraWinGrid
                     gc.SortMode = DataGridViewColumnSortMode.Automatic
                     _grid.Columns.Add(gc)
                 End If
-                band.Columns.Items.Add(New UltraGridColumn(p.Name, band.Columns.Count, p, gc))
+                cols.Add(New UltraGridColumn(p, gc))
             Next
             Return list
         End Function
-    End Class
 
-    ''' <summary>Turns the data sources the program binds into a list and its item properties.</summary>
-    Friend Module DataBinding
-        Function ToList(ByVal source As Object) As IList
-            If TypeOf source Is DataSet Then
-                If CType(source, DataSet).Tables.Count = 0 Then Return Nothing
-                source = CType(source, DataSet).Tables(0)
-            End If
-            If TypeOf source Is IListSource Then Return CType(source, IListSource).GetList()
-            If TypeOf source Is IList Then Return CType(source, IList)
-            If TypeOf source Is IEnumerable Then Return New ArrayList(CType(source, IEnumerable).Cast(Of Object)().ToArray())
-            Return Nothing
-        End Function
-
-        Function ItemProperties(ByVal list As IList) As PropertyDescriptorCollection
+        Private Shared Function ItemProperties(ByVal list As IList) As PropertyDescriptorCollection
             If TypeOf list Is ITypedList Then Return CType(list, ITypedList).GetItemProperties(Nothing)
             Dim itemType As Type = Nothing
             For Each i As Type In list.GetType().GetInterfaces()
@@ -420,78 +325,26 @@ Namespace Infragistics.Win.UltraWinGrid
             If itemType Is Nothing Then Return New PropertyDescriptorCollection(Nothing)
             Return TypeDescriptor.GetProperties(itemType)
         End Function
-
-        ''' <summary>Writes a value back to a row's source item (DataRowView or object).</summary>
-        Sub WriteBack(ByVal item As Object, ByVal column As UltraGridColumn, ByVal value As Object)
-            If item Is Nothing OrElse column.Prop Is Nothing Then Return
-            If TypeOf item Is DataRowView Then
-                CType(item, DataRowView).Row(column.Key) = If(value Is Nothing, DBNull.Value, value)
-            ElseIf Not column.Prop.IsReadOnly Then
-                Dim t As Type = If(Nullable.GetUnderlyingType(column.Prop.PropertyType), column.Prop.PropertyType)
-                If IsDBNull(value) Then value = Nothing
-                If value IsNot Nothing AndAlso Not t.IsInstanceOfType(value) Then value = Convert.ChangeType(value, t)
-                column.Prop.SetValue(item, value)
-            End If
-        End Sub
-    End Module
+    End Class
 
     Public Class UltraGridCell
         Private ReadOnly _row As DataGridViewRow
-        Private ReadOnly _column As UltraGridColumn
 
         Friend Sub New(ByVal row As DataGridViewRow, ByVal column As UltraGridColumn)
             _row = row
-            _column = column
+            Me.Column = column
         End Sub
 
         Public ReadOnly Property Column As UltraGridColumn
-            Get
-                Return _column
-            End Get
-        End Property
 
         ''' <summary>The cell's value; setting it also writes it to the row's source item.</summary>
         Public Property Value As Object
             Get
-                Return _row.Cells(_column.GridColumn.Index).Value
+                Return _row.Cells(Column.GridColumn.Index).Value
             End Get
             Set(ByVal value As Object)
-                _row.Cells(_column.GridColumn.Index).Value = value
+                _row.Cells(Column.GridColumn.Index).Value = value
             End Set
-        End Property
-
-        Public ReadOnly Property Text As String
-            Get
-                Return Convert.ToString(_row.Cells(_column.GridColumn.Index).FormattedValue)
-            End Get
-        End Property
-    End Class
-
-    Public Class CellsCollection
-        Private ReadOnly _row As DataGridViewRow
-        Private ReadOnly _columns As ColumnsCollection
-
-        Friend Sub New(ByVal row As DataGridViewRow, ByVal columns As ColumnsCollection)
-            _row = row
-            _columns = columns
-        End Sub
-
-        Default Public ReadOnly Property Item(ByVal key As String) As UltraGridCell
-            Get
-                Return New UltraGridCell(_row, _columns(key))
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraGridCell
-            Get
-                Return New UltraGridCell(_row, _columns(index))
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _columns.Count
-            End Get
         End Property
     End Class
 
@@ -504,9 +357,13 @@ Namespace Infragistics.Win.UltraWinGrid
             Me.Row = row
         End Sub
 
-        Public ReadOnly Property Cells As CellsCollection
+        Public ReadOnly Property Cells As KeyedList(Of UltraGridCell)
             Get
-                Return New CellsCollection(Row, _grid.DisplayLayout.Bands(0).Columns)
+                Dim list As New KeyedList(Of UltraGridCell)(Function(c) c.Column.Key)
+                For Each c As UltraGridColumn In _grid.DisplayLayout.Bands(0).Columns.Items
+                    list.Add(New UltraGridCell(Row, c))
+                Next
+                Return list
             End Get
         End Property
 
@@ -547,33 +404,15 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class RowsCollection
-        Implements IEnumerable
-        Private ReadOnly _grid As UltraGrid
-        Private ReadOnly _rows As IList(Of DataGridViewRow)
-
+        Inherits KeyedList(Of UltraGridRow)
         Friend Sub New(ByVal grid As UltraGrid, ByVal rows As IEnumerable(Of DataGridViewRow))
-            _grid = grid
-            _rows = rows.ToList()
+            MyBase.New(Function(r) "")
+            For Each r As DataGridViewRow In rows
+                Add(New UltraGridRow(grid, r))
+            Next
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _rows.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraGridRow
-            Get
-                Return New UltraGridRow(_grid, _rows(index))
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As RowEnumerator
-            Return New RowEnumerator(_rows.Select(Function(r) New UltraGridRow(_grid, r)))
-        End Function
-
-        Private Function GetEnumeratorObject() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
+        Public Shadows Function GetEnumerator() As RowEnumerator
+            Return New RowEnumerator(Items)
         End Function
     End Class
 
@@ -590,10 +429,10 @@ Namespace Infragistics.Win.UltraWinGrid
             _grid = grid
         End Sub
 
-        ''' <summary>The selected rows in row order, taken when read.</summary>
+        ''' <summary>The selected visible rows in row order, as they are when read.</summary>
         Public ReadOnly Property Rows As SelectedRowsCollection
             Get
-                Return New SelectedRowsCollection(_grid, _grid.BaseRows.Cast(Of DataGridViewRow)().Where(Function(r) r.Selected AndAlso r.Visible))
+                Return New SelectedRowsCollection(_grid, _grid.BaseRows.Where(Function(r) r.Selected AndAlso r.Visible))
             End Get
         End Property
     End Class
@@ -632,7 +471,6 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
-        ''' <summary>Reads DataSource again: columns, rows, then InitializeLayout.</summary>
         Public Sub DataBind()
             _binding = True
             Try
@@ -642,10 +480,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim list As IList = DisplayLayout.LoadColumns(_dataSource)
                 Dim cols As List(Of UltraGridColumn) = DisplayLayout.Bands(0).Columns.Items
                 For Each item As Object In list
-                    Dim values(cols.Count - 1) As Object
-                    For i As Integer = 0 To cols.Count - 1
-                        values(i) = cols(i).Prop.GetValue(item)
-                    Next
+                    Dim values As Object() = cols.Select(Function(c) c.Prop.GetValue(item)).ToArray()
                     MyBase.Rows(MyBase.Rows.Add(values)).Tag = item
                 Next
                 CurrentCell = Nothing
@@ -658,15 +493,15 @@ Namespace Infragistics.Win.UltraWinGrid
             FitColumns()
         End Sub
 
-        Friend ReadOnly Property BaseRows As DataGridViewRowCollection
+        Friend ReadOnly Property BaseRows As IEnumerable(Of DataGridViewRow)
             Get
-                Return MyBase.Rows
+                Return MyBase.Rows.Cast(Of DataGridViewRow)()
             End Get
         End Property
 
         Public Shadows ReadOnly Property Rows As RowsCollection
             Get
-                Return New RowsCollection(Me, MyBase.Rows.Cast(Of DataGridViewRow)())
+                Return New RowsCollection(Me, BaseRows)
             End Get
         End Property
 
@@ -680,12 +515,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 If value Is Nothing Then
                     CurrentCell = Nothing
                 Else
-                    For Each c As DataGridViewCell In value.Row.Cells
-                        If c.Visible Then
-                            CurrentCell = c
-                            Exit For
-                        End If
-                    Next
+                    CurrentCell = value.Row.Cells.Cast(Of DataGridViewCell)().FirstOrDefault(Function(c) c.Visible)
                 End If
             End Set
         End Property
@@ -722,8 +552,17 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
             MyBase.OnCellValueChanged(e)
             If _binding OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
-            Dim row As DataGridViewRow = MyBase.Rows(e.RowIndex)
-            DataBinding.WriteBack(row.Tag, DisplayLayout.Bands(0).Columns(e.ColumnIndex), row.Cells(e.ColumnIndex).Value)
+            Dim item As Object = MyBase.Rows(e.RowIndex).Tag
+            Dim value As Object = MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
+            Dim col As UltraGridColumn = DisplayLayout.Bands(0).Columns(e.ColumnIndex)
+            If TypeOf item Is DataRowView Then
+                CType(item, DataRowView).Row(col.Key) = If(value, DBNull.Value)
+            ElseIf item IsNot Nothing AndAlso Not col.Prop.IsReadOnly Then
+                Dim t As Type = If(Nullable.GetUnderlyingType(col.Prop.PropertyType), col.Prop.PropertyType)
+                If IsDBNull(value) Then value = Nothing
+                If value IsNot Nothing AndAlso Not t.IsInstanceOfType(value) Then value = Convert.ChangeType(value, t)
+                col.Prop.SetValue(item, value)
+            End If
         End Sub
 
         Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
@@ -750,11 +589,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Event InitializeLayout As EventHandler(Of InitializeLayoutEventArgs)
         Public Event ValueChanged As EventHandler
 
-        Public Sub New()
-            DisplayLayout = New UltraGridLayout(Nothing)
-        End Sub
-
-        Public ReadOnly Property DisplayLayout As UltraGridLayout
+        Public ReadOnly Property DisplayLayout As New UltraGridLayout(Nothing)
         Public Property CharacterCasing As CharacterCasing
         Public Property DisplayStyle As EmbeddableElementDisplayStyle
 
@@ -778,10 +613,9 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
-        ''' <summary>Binds the list again and raises InitializeLayout.</summary>
+        ''' <summary>Binds the list again (nothing selected) and raises InitializeLayout.</summary>
         Public Sub DataBind()
-            Dim list As IList = DisplayLayout.LoadColumns(_dataSource)
-            If _dataSource Is Nothing Then list = Nothing
+            Dim list As IList = If(_dataSource Is Nothing, Nothing, DisplayLayout.LoadColumns(_dataSource))
             Dim valueMember As String = Me.ValueMember
             Dim displayMember As String = Me.DisplayMember
             _binding = True
@@ -802,20 +636,17 @@ Namespace Infragistics.Win.UltraWinGrid
         ''' <summary>The value member of the selected row, or Nothing.</summary>
         Public Property Value As Object
             Get
-                If SelectedIndex < 0 Then Return Nothing
-                Return SelectedValue
+                Return If(SelectedIndex < 0, Nothing, SelectedValue)
             End Get
             Set(ByVal value As Object)
                 Dim index As Integer = -1
-                If value IsNot Nothing AndAlso Not IsDBNull(value) Then
-                    For i As Integer = 0 To Items.Count - 1
-                        Dim v As Object = FilterItemOnProperty(Items(i), ValueMember)
-                        If Object.Equals(v, value) OrElse Convert.ToString(v) = Convert.ToString(value) Then
-                            index = i
-                            Exit For
-                        End If
-                    Next
-                End If
+                For i As Integer = 0 To Items.Count - 1
+                    Dim v As Object = FilterItemOnProperty(Items(i), ValueMember)
+                    If value IsNot Nothing AndAlso Not IsDBNull(value) AndAlso (Object.Equals(v, value) OrElse Convert.ToString(v) = Convert.ToString(value)) Then
+                        index = i
+                        Exit For
+                    End If
+                Next
                 SelectedIndex = index
             End Set
         End Property

@@ -1,8 +1,11 @@
 ' Stand-in for the Infragistics.Win.Misc namespace of the Infragistics WinForms controls:
-' UltraGroupBox, UltraButton and UltraLabel (the plain WinForms control underneath, plus an
-' Appearance), and UltraDesktopAlert, which shows a small topmost window at the bottom right of
-' the screen with a caption, the text as a link, its alert buttons, a drop-down button and a
-' close button, and raises the events the program handles. Written from the program's callers.
+' UltraGroupBox, UltraButton and UltraLabel (the plain WinForms control underneath; the label
+' has an Appearance), and UltraDesktopAlert. Its Show(caption, text) opens a small topmost window
+' at the bottom right of the screen: caption and close (X) button, the text as a link
+' (DesktopAlertLinkClicked), a button per AlertButtons entry (AlertButtonClicked) and, when
+' DropDownButtonVisible is True, a drop-down button (DropDownButtonClicked); MouseEnterElement is
+' raised when the mouse enters it. With AutoClose it closes after AutoCloseDelay ms unless the
+' mouse is over it. Written from the program's callers.
 
 Imports System.ComponentModel
 Imports Infragistics.Win
@@ -12,17 +15,6 @@ Namespace Infragistics.Win.Misc
     Public Class UltraGroupBox
         Inherits GroupBox
         Implements ISupportInitialize
-        Private _appearance As Appearance
-
-        Public Property Appearance As Appearance
-            Get
-                If _appearance Is Nothing Then _appearance = Infragistics.Win.Appearance.Link(Nothing, Nothing, Me)
-                Return _appearance
-            End Get
-            Set(ByVal value As Appearance)
-                _appearance = Infragistics.Win.Appearance.Link(_appearance, value, Me)
-            End Set
-        End Property
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -32,17 +24,6 @@ Namespace Infragistics.Win.Misc
 
     Public Class UltraButton
         Inherits Button
-        Private _appearance As Appearance
-
-        Public Property Appearance As Appearance
-            Get
-                If _appearance Is Nothing Then _appearance = Infragistics.Win.Appearance.Link(Nothing, Nothing, Me)
-                Return _appearance
-            End Get
-            Set(ByVal value As Appearance)
-                _appearance = Infragistics.Win.Appearance.Link(_appearance, value, Me)
-            End Set
-        End Property
     End Class
 
     Public Class UltraLabel
@@ -62,23 +43,9 @@ Namespace Infragistics.Win.Misc
 
     ''' <summary>A button shown on the alert window; its click raises AlertButtonClicked.</summary>
     Public Class UltraDesktopAlertButton
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal key As String)
-            Me.Key = key
-        End Sub
         Public Property Key As String = ""
         Public Property ToolTipText As String = ""
         Public Property Appearance As New Appearance
-    End Class
-
-    Public Class UltraDesktopAlertButtonsCollection
-        Inherits System.Collections.ObjectModel.Collection(Of UltraDesktopAlertButton)
-        Public Sub AddRange(ByVal buttons As UltraDesktopAlertButton())
-            For Each b As UltraDesktopAlertButton In buttons
-                Add(b)
-            Next
-        End Sub
     End Class
 
     ''' <summary>One open alert window, as Show returns it.</summary>
@@ -91,12 +58,6 @@ Namespace Infragistics.Win.Misc
         Public ReadOnly Property DesktopAlertWindow As Form
             Get
                 Return _window
-            End Get
-        End Property
-
-        Public ReadOnly Property IsOpen As Boolean
-            Get
-                Return Not _window.IsDisposed AndAlso _window.Visible
             End Get
         End Property
 
@@ -133,14 +94,6 @@ Namespace Infragistics.Win.Misc
         Public ReadOnly Property WindowInfo As UltraDesktopAlertWindowInfo
     End Class
 
-    ''' <summary>
-    ''' Shows desktop alerts. Show(caption, text) opens a borderless topmost window at the bottom
-    ''' right of the working area: caption and close (X) button on top, the text as a link
-    ''' (DesktopAlertLinkClicked), then one button per AlertButtons entry (AlertButtonClicked) and,
-    ''' when DropDownButtonVisible is True, a drop-down button (DropDownButtonClicked).
-    ''' MouseEnterElement is raised when the mouse enters the window or one of its parts. With
-    ''' AutoClose True the window closes after AutoCloseDelay ms, unless the mouse is over it.
-    ''' </summary>
     Public Class UltraDesktopAlert
         Inherits Component
         Implements ISupportInitialize
@@ -152,7 +105,7 @@ Namespace Infragistics.Win.Misc
             container.Add(Me)
         End Sub
 
-        Public ReadOnly Property AlertButtons As New UltraDesktopAlertButtonsCollection
+        Public ReadOnly Property AlertButtons As New KeyedList(Of UltraDesktopAlertButton)(Function(b) b.Key)
         Public Property AllowMove As DefaultableBoolean
         Public Property AutoClose As DefaultableBoolean = DefaultableBoolean.True
         Public Property AutoCloseDelay As Integer = 5000
@@ -166,10 +119,8 @@ Namespace Infragistics.Win.Misc
         Public Event MouseEnterElement As EventHandler(Of UIElementEventArgs)
 
         Public Function Show(ByVal caption As String, ByVal text As String) As UltraDesktopAlertWindowInfo
-            Dim win As New Form With {.FormBorderStyle = FormBorderStyle.FixedSingle, .ControlBox = False,
-                .TopMost = True, .ShowInTaskbar = False, .StartPosition = FormStartPosition.Manual,
-                .ClientSize = New Size(300, 120), .BackColor = SystemColors.Info, .Text = ""}
-            win.FormBorderStyle = FormBorderStyle.None
+            Dim win As New Form With {.FormBorderStyle = FormBorderStyle.None, .TopMost = True, .ShowInTaskbar = False,
+                .StartPosition = FormStartPosition.Manual, .BackColor = SystemColors.Info}
             Dim info As New UltraDesktopAlertWindowInfo(win)
             Dim tips As New ToolTip
 

@@ -1,36 +1,29 @@
 ' Stand-in for the Infragistics.Win.UltraWinToolbars namespace of the Infragistics WinForms
 ' controls: UltraToolbarsManager with its Tools (ButtonTool, PopupMenuTool) and the dock areas
-' the designer creates (plain controls docked at their edge). PopupMenuTool.ShowPopup shows a
+' the designer creates (empty controls docked at their edge). PopupMenuTool.ShowPopup shows a
 ' context menu of its tools' captions, a separator before each tool whose
 ' InstanceProps.IsFirstInGroup is set, and a click raises the manager's ToolClick with that tool
 ' (e.Tool.Key). Written from the program's callers.
 
 Imports System.ComponentModel
-Imports Infragistics.Win
 
 Namespace Infragistics.Win.UltraWinToolbars
 
     Public Enum DockedPosition
-        Top = 0
-        Bottom = 1
-        Left = 2
-        Right = 3
+        Top
+        Bottom
+        Left
+        Right
     End Enum
 
     Public Enum MenuAnimationStyle
-        [Default] = 0
-        None = 1
-        Slide = 2
-        Unfold = 3
-        Fade = 4
+        [Default]
     End Enum
 
-    ''' <summary>Settings shared by every instance of a tool (the one in the manager and those in menus).</summary>
     Public Class SharedProps
         Public Property Caption As String = ""
     End Class
 
-    ''' <summary>Settings of one instance of a tool in a menu.</summary>
     Public Class InstanceProps
         Public Property IsFirstInGroup As Boolean
     End Class
@@ -56,68 +49,20 @@ Namespace Infragistics.Win.UltraWinToolbars
     End Class
 
     Public Class ToolsCollection
-        Implements IEnumerable
-        Private ReadOnly _tools As New List(Of ToolBase)
-        Private ReadOnly _manager As UltraToolbarsManager
-        Private ReadOnly _owner As PopupMenuTool
+        Inherits KeyedList(Of ToolBase)
+        Private ReadOnly _manager As Func(Of UltraToolbarsManager)
 
-        Friend Sub New(ByVal manager As UltraToolbarsManager, ByVal owner As PopupMenuTool)
+        Friend Sub New(ByVal manager As Func(Of UltraToolbarsManager))
+            MyBase.New(Function(t) t.Key, Sub(t) t.Manager = manager())
             _manager = manager
-            _owner = owner
         End Sub
 
-        Public Sub Add(ByVal tool As ToolBase)
-            tool.Manager = _manager
-            If TypeOf tool Is PopupMenuTool Then CType(tool, PopupMenuTool).Tools.Attach(_manager)
-            _tools.Add(tool)
-        End Sub
-
-        Public Sub AddRange(ByVal tools As ToolBase())
-            For Each t As ToolBase In tools
-                Add(t)
-            Next
-        End Sub
-
-        ''' <summary>Adds instances of the manager's tools with these keys (menus only).</summary>
+        ''' <summary>Adds instances of the manager's tools with these keys (in a menu).</summary>
         Public Sub AddToolRange(ByVal keys As String())
-            Dim root As UltraToolbarsManager = If(_manager, _owner.Manager)
             For Each key As String In keys
-                Dim source As ToolBase = root.Tools(key)
-                Dim instance As New ButtonTool(key) With {.SharedProps = source.SharedProps}
-                instance.Manager = root
-                _tools.Add(instance)
+                Add(New ButtonTool(key) With {.SharedProps = _manager().Tools(key).SharedProps})
             Next
         End Sub
-
-        Friend Sub Attach(ByVal manager As UltraToolbarsManager)
-            For Each t As ToolBase In _tools
-                t.Manager = manager
-            Next
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _tools.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As ToolBase
-            Get
-                Return _tools(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal key As String) As ToolBase
-            Get
-                Dim found As ToolBase = _tools.Find(Function(t) t.Key = key)
-                If found Is Nothing Then Throw New ArgumentException("Key not found: " & key, "key")
-                Return found
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _tools.GetEnumerator()
-        End Function
     End Class
 
     Public Class PopupMenuTool
@@ -125,7 +70,7 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Public Sub New(ByVal key As String)
             MyBase.New(key)
-            Tools = New ToolsCollection(Nothing, Me)
+            Tools = New ToolsCollection(Function() Manager)
         End Sub
 
         Public ReadOnly Property Tools As ToolsCollection
@@ -158,7 +103,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Implements ISupportInitialize
 
         Public Sub New()
-            Tools = New ToolsCollection(Me, Nothing)
+            Tools = New ToolsCollection(Function() Me)
         End Sub
 
         Public Sub New(ByVal container As IContainer)
@@ -184,7 +129,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Sub
     End Class
 
-    ''' <summary>An edge of the form where toolbars would dock; docked there, empty.</summary>
+    ''' <summary>An edge of the form where toolbars would dock: docked there, empty.</summary>
     Public Class UltraToolbarsDockArea
         Inherits Control
         Private _position As DockedPosition

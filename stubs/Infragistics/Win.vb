@@ -1,75 +1,107 @@
 ' Stand-in for the Infragistics.Win namespace of the Infragistics WinForms controls: the
-' Appearance object that the designers fill in, the enums they set and UIElementEventArgs.
-' Written from the program's own callers only. An Appearance's colours, image and horizontal
-' alignment reach every control it is assigned to, at once; the other settings are kept only.
+' Appearance object that the designers fill in, the enums they set, UIElementEventArgs, and
+' KeyedList, the collection (by position or key) the stand-in's collections are built on.
+' Written from the program's own callers only. An Appearance's back and fore colours (and a
+' label's image) reach every control it is assigned to, at once; the rest is kept only.
 
 Namespace Infragistics.Win
 
     Public Enum DefaultableBoolean
-        [Default] = 0
-        [True] = 1
-        [False] = 2
+        [Default]
+        [True]
+        [False]
     End Enum
 
     Public Enum GradientStyle
-        [Default] = 0
-        None = 1
-        Vertical = 2
-        Horizontal = 3
+        [Default]
+        Vertical
+        Horizontal
     End Enum
 
     Public Enum GradientAlignment
-        [Default] = 0
-        Element = 1
-        Client = 2
-        Form = 3
+        [Default]
+        Element
     End Enum
 
     Public Enum TextTrimming
-        [Default] = 0
-        None = 1
-        Character = 2
-        Word = 3
-        EllipsisCharacter = 4
-        EllipsisWord = 5
+        [Default]
+        EllipsisCharacter
     End Enum
 
     Public Enum HAlign
-        [Default] = 0
-        Left = 1
-        Center = 2
-        Right = 3
+        [Default]
+        Left
+        Center
+        Right
     End Enum
 
     Public Enum UIElementBorderStyle
-        [Default] = 0
-        None = 1
-        Solid = 2
-        Dotted = 3
-        Dashed = 4
-        Inset = 5
-        Raised = 6
+        [Default]
+        Solid
+        Dotted
     End Enum
 
     Public Enum UIElementButtonStyle
-        [Default] = 0
-        Flat = 1
-        Button = 2
-        Button3D = 3
-        Borderless = 4
+        [Default]
     End Enum
 
     Public Enum HeaderStyle
-        [Default] = 0
-        Standard = 1
-        WindowsXPCommand = 2
+        [Default]
+        WindowsXPCommand
     End Enum
 
     Public Enum EmbeddableElementDisplayStyle
-        [Default] = 0
-        Standard = 1
-        Office2007 = 2
+        [Default]
     End Enum
+
+    ''' <summary>Items by position or by key (a key that is not there throws).</summary>
+    Public Class KeyedList(Of T)
+        Implements IEnumerable
+        Friend ReadOnly Items As New List(Of T)
+        Private ReadOnly _key As Func(Of T, String)
+        Private ReadOnly _added As Action(Of T)
+
+        Friend Sub New(ByVal key As Func(Of T, String), Optional ByVal added As Action(Of T) = Nothing)
+            _key = key
+            _added = added
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As T
+            Get
+                Return Items(index)
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal key As String) As T
+            Get
+                For Each i As T In Items
+                    If String.Equals(_key(i), key, StringComparison.OrdinalIgnoreCase) Then Return i
+                Next
+                Throw New ArgumentException("Key not found: " & key, "key")
+            End Get
+        End Property
+
+        Public Sub Add(ByVal item As T)
+            Items.Add(item)
+            If _added IsNot Nothing Then _added(item)
+        End Sub
+
+        Public Sub AddRange(ByVal items As T())
+            For Each i As T In items
+                Add(i)
+            Next
+        End Sub
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return Items.GetEnumerator()
+        End Function
+    End Class
 
     ''' <summary>Raised with the element (control part) the mouse went over.</summary>
     Public Class UIElementEventArgs
@@ -81,15 +113,13 @@ Namespace Infragistics.Win
     End Class
 
     ''' <summary>
-    ''' Look of a control part. BackColor, ForeColor, Image and TextHAlign are pushed to the
-    ''' controls it is assigned to (see Owners); the gradient, border and trimming settings are
-    ''' only kept.
+    ''' Look of a control part. BackColor and ForeColor (and Image, on a label) are pushed to the
+    ''' controls it is assigned to (Owners) whenever they change; the rest is only kept.
     ''' </summary>
     Public Class Appearance
         Private _backColor As Color = Color.Empty
         Private _foreColor As Color = Color.Empty
         Private _image As Object
-        Private _textHAlign As HAlign = HAlign.Default
         Friend ReadOnly Owners As New List(Of Control)
 
         Public Sub New()
@@ -138,25 +168,16 @@ Namespace Infragistics.Win
         End Property
 
         Public Property TextHAlign As HAlign
-            Get
-                Return _textHAlign
-            End Get
-            Set(ByVal value As HAlign)
-                _textHAlign = value
-                ApplyAll()
-            End Set
-        End Property
 
         Public Property TextHAlignAsString As String
             Get
-                Return _textHAlign.ToString()
+                Return TextHAlign.ToString()
             End Get
             Set(ByVal value As String)
                 TextHAlign = CType([Enum].Parse(GetType(HAlign), value, True), HAlign)
             End Set
         End Property
 
-        ''' <summary>The Image as a picture, or Nothing.</summary>
         Friend ReadOnly Property Picture As Image
             Get
                 Return TryCast(_image, Image)
@@ -181,24 +202,8 @@ Namespace Infragistics.Win
         Friend Sub ApplyTo(ByVal c As Control)
             c.BackColor = _backColor
             c.ForeColor = _foreColor
-            Dim align As ContentAlignment = ContentAlignment.MiddleLeft
-            If _textHAlign = HAlign.Center Then align = ContentAlignment.MiddleCenter
-            If _textHAlign = HAlign.Right Then align = ContentAlignment.MiddleRight
-            If TypeOf c Is Label Then
-                If Picture IsNot Nothing Then CType(c, Label).Image = Picture
-                If _textHAlign <> HAlign.Default Then CType(c, Label).TextAlign = align
-            ElseIf TypeOf c Is ButtonBase Then
-                If Picture IsNot Nothing Then CType(c, ButtonBase).Image = Picture
-                If _textHAlign <> HAlign.Default Then CType(c, ButtonBase).TextAlign = align
-            ElseIf TypeOf c Is TextBox AndAlso _textHAlign <> HAlign.Default Then
-                CType(c, TextBox).TextAlign = CType([Enum].Parse(GetType(HorizontalAlignment), _textHAlign.ToString()), HorizontalAlignment)
-            End If
+            If TypeOf c Is Label AndAlso Picture IsNot Nothing Then CType(c, Label).Image = Picture
         End Sub
-    End Class
-
-    ''' <summary>The list of shared appearances a layout keeps.</summary>
-    Public Class AppearancesCollection
-        Inherits System.Collections.ObjectModel.Collection(Of Appearance)
     End Class
 
 End Namespace

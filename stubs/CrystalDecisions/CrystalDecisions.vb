@@ -11,6 +11,7 @@
 '
 ' Use (ReportDocument):
 '     Load(path)                              reads the layout
+'     ParameterNames                          the names its Parameters line declares
 '     SetParameterValue(name, value)          a value for a declared parameter (else throws)
 '     SetDatabaseLogon(user, password, server, database)   the connection, built with
 '                                             SqlConnectionStringBuilder (no user: integrated
@@ -21,9 +22,8 @@
 '                                             declared parameter without a value throws
 ' A ReportClass (a typed report such as rptCallPerformance) loads Reports\<ResourceName> beside
 ' the program when it has not been loaded otherwise.
-' CrystalReportViewer.ReportSource takes a ReportDocument, an ICachedReport or a layout path and
-' shows the title and the rows in a DataGridView (an error shows as text instead);
-' RefreshReport() runs the query again.
+' CrystalReportViewer.ReportSource takes a ReportDocument: the viewer runs GetData and shows the
+' title and the rows in a DataGridView (an error shows as red text instead).
 
 Imports System.ComponentModel
 Imports System.Data.SqlClient
@@ -61,17 +61,10 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public ReadOnly Property Name As String
     End Class
 
-    Public Class Sections
-        Inherits System.Collections.ObjectModel.ReadOnlyCollection(Of Section)
-        Friend Sub New(ByVal list As IList(Of Section))
-            MyBase.New(list)
-        End Sub
-    End Class
-
     ''' <summary>The five sections of a layout: report header, page header, details, report footer, page footer.</summary>
     Public Class ReportDefinition
-        Public ReadOnly Property Sections As New Sections(New Section() {New Section("ReportHeader"),
-            New Section("PageHeader"), New Section("Details"), New Section("ReportFooter"), New Section("PageFooter")})
+        Public ReadOnly Property Sections As New List(Of Section) From {New Section("ReportHeader"),
+            New Section("PageHeader"), New Section("Details"), New Section("ReportFooter"), New Section("PageFooter")}
     End Class
 
     Public Class ReportDocument
@@ -82,9 +75,8 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         Public Property Title As String = ""
         Public Property ConnectionString As String = ""
-        Public ReadOnly Property Sql As String = ""
+        Private _sql As String = ""
         Public ReadOnly Property ParameterNames As New List(Of String)
-        Public ReadOnly Property FilePath As String = ""
         Public ReadOnly Property ReportDefinition As New ReportDefinition
 
         Public Sub Load(ByVal path As String)
@@ -112,8 +104,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 End If
             Next
             If sqlStart < 0 Then Throw New FormatException(path & ": no 'SQL:' line")
-            _Sql = String.Join(Environment.NewLine, lines, sqlStart, lines.Length - sqlStart).Trim()
-            _FilePath = path
+            _sql = String.Join(Environment.NewLine, lines, sqlStart, lines.Length - sqlStart).Trim()
             Loaded = True
         End Sub
 
@@ -141,7 +132,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Function GetData() As DataTable
             EnsureLoaded()
             Dim table As New DataTable(Title)
-            Using cn As New SqlConnection(ConnectionString), cmd As New SqlCommand(Sql, cn)
+            Using cn As New SqlConnection(ConnectionString), cmd As New SqlCommand(_sql, cn)
                 For Each name As String In ParameterNames
                     If Not _values.ContainsKey(name) Then Throw New InvalidOperationException("No value for report parameter " & name)
                     cmd.Parameters.AddWithValue("@" & name, If(_values(name), DBNull.Value))
@@ -193,42 +184,28 @@ Namespace CrystalDecisions.Windows.Forms
             Controls.Add(_title)
         End Sub
 
-        ''' <summary>A ReportDocument, an ICachedReport or a layout file path.</summary>
         Public Property ReportSource As Object
             Get
                 Return _source
             End Get
             Set(ByVal value As Object)
                 _source = value
-                RefreshReport()
+                ShowReport()
             End Set
         End Property
 
-        Public Sub RefreshReport()
-            Dim doc As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
-            If TypeOf _source Is CrystalDecisions.ReportSource.ICachedReport Then
-                doc = CType(_source, CrystalDecisions.ReportSource.ICachedReport).CreateReport()
-            ElseIf TypeOf _source Is String Then
-                doc = New CrystalDecisions.CrystalReports.Engine.ReportDocument
-                doc.Load(CStr(_source))
-            Else
-                doc = TryCast(_source, CrystalDecisions.CrystalReports.Engine.ReportDocument)
-            End If
+        Private Sub ShowReport()
+            Dim doc As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(_source, CrystalDecisions.CrystalReports.Engine.ReportDocument)
             _grid.DataSource = Nothing
-            _title.Text = ""
-            _error.Visible = False
-            _grid.Visible = True
-            If doc Is Nothing Then Return
+            _error.Text = ""
             Try
-                Dim table As DataTable = doc.GetData()
-                _title.Text = doc.Title
-                _grid.DataSource = table
+                If doc IsNot Nothing Then _grid.DataSource = doc.GetData()
             Catch ex As Exception
-                _title.Text = doc.Title
                 _error.Text = ex.Message
-                _error.Visible = True
-                _grid.Visible = False
             End Try
+            _title.Text = If(doc Is Nothing, "", doc.Title)
+            _error.Visible = _error.Text <> ""
+            _grid.Visible = Not _error.Visible
         End Sub
     End Class
 

@@ -30,6 +30,8 @@ Public Class clsFormUtilities
     Const MF_REMOVE As Integer = &H1000
 
     Public Shared Sub RemoveCloseButton(ByVal frm As Windows.Forms.Form)
+        ' The system menu is a Windows API; elsewhere CreateParams and OnFormClosing keep the window open.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub
         Dim hSysMenu As IntPtr = GetSystemMenu(frm.Handle, False)
         If hSysMenu <> IntPtr.Zero Then
             'Get system menu's item count

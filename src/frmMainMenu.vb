@@ -438,9 +438,9 @@ Public Class frmMainMenu
 
 
     Private Sub ShowChildForm(ByVal frmChild As Form)
-        ' Every screen goes through here. It becomes an MDI child and is then hosted in the
-        ' right-hand panel of the split container, beside the navigation bar.
-        frmChild.MdiParent = Me
+        ' Every screen goes through here. It becomes a child window hosted in the right-hand
+        ' panel of the split container, beside the navigation bar.
+        frmChild.TopLevel = False
         frmChild.Parent = SplitContainer1.Panel2
         frmChild.Text = "Window"
         frmChild.Show()

@@ -51,7 +51,7 @@ Public Class ProgramTests
             TryLogin("admin", "admin", True)
             Dim frm As New frmLogin(False)
             ApplicationVariables.gResult = -1
-            RunPrivate(frm, "frmLogin_Load", frm, EventArgs.Empty)
+            frm.Show()
             Assert.Equal("admin", frm.txtUsername.Text)
             Assert.Equal(1, ApplicationVariables.gResult)
         Finally
@@ -99,12 +99,13 @@ Public Class ProgramTests
         Dim strMinutes As String = clsAppconfigSettings.ReadSetting("DesktopAlertLoopTime")
         Dim strSeconds As String = clsAppconfigSettings.ReadSetting("DesktopNewMessageAlertLoopTime")
         Try
-            ClsAppData.DesktopAlertLoopTime = 5
-            Assert.Equal(300000.0, ClsAppData.DesktopAlertLoopTime)
-            Assert.Equal(5.0, ClsAppData.DesktopAlertLoopTimeInMinute)
+            Assert.Equal(CDbl(strMinutes) * 60000, ClsAppData.DesktopAlertLoopTime)
+            Assert.Equal(CDbl(strMinutes), ClsAppData.DesktopAlertLoopTimeInMinute)
+            Assert.Equal(CDbl(strSeconds) * 1000, ClsAppData.DesktopNewMessageAlertLoopTimeInSecs)
             ClsAppData.DesktopNewMessageAlertLoopTimeInMins = 2
             Assert.Equal("120", clsAppconfigSettings.ReadSetting("DesktopNewMessageAlertLoopTime"))
-            Assert.Equal(120000.0, ClsAppData.DesktopNewMessageAlertLoopTimeInSecs)
+            ClsAppData.DesktopAlertLoopTime = 5
+            Assert.Equal("5", clsAppconfigSettings.ReadSetting("DesktopAlertLoopTime"))
             Dim ex = Assert.Throws(Of Exception)(Sub() ClsAppData.WriteAppSettingKey("NoSuchKey", "1"))
             Assert.Equal("Configuration Key Name not Found : NoSuchKey", ex.Message)
         Finally

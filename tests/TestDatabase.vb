@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -13,9 +11,7 @@ Friend Module TestDatabase
     Function Create() As String
         m_intCount += 1
         Dim strName As String = "T" & Process.GetCurrentProcess.Id & "_" & m_intCount & "_" & Environment.TickCount
-        Dim csb As New SqlConnectionStringBuilder(clsAppconfigSettings.ReadSetting("ConnectionString"))
-        csb.InitialCatalog = "master"
-        SQLHelper.ExecuteNonQuery(csb.ConnectionString, CommandType.Text, "CREATE DATABASE [" & strName & "]")
+        SQLHelper.ExecuteNonQuery("Data Source=.\SQLEXPRESS;Initial Catalog=master;User ID=sa", CommandType.Text, "CREATE DATABASE [" & strName & "]")
         ApplicationVariables.gStrDatabaseName = strName
         Dim strMessage As String = "", strConnection As String = ""
         Assert.True(RunCreateScriptsForSingleEnterprise(strMessage, strConnection), strMessage)

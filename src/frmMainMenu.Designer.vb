@@ -693,7 +693,7 @@ Partial Class frmMainMenu
         Me.Controls.Add(Me._frmMainMenu_Toolbars_Dock_Area_Bottom)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.IsMdiContainer = True
+        Me.IsMdiContainer = False
         Me.MainMenuStrip = Me.MenuStrip
         Me.MinimumSize = New System.Drawing.Size(1022, 736)
         Me.Name = "frmMainMenu"

@@ -17,6 +17,17 @@ Partial Public Class frmReportMonthlyContactType
         dtPkStartDate.Value = Today.AddMonths(-1)
     End Sub
 
+    Private Sub btnRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Not ValidateInput() Then Exit Sub
+
+        ' From the first day of the start month 00:00:00 to the last day of the end month 23:59:59.
+        gCallStartDate = New Date(dtPkStartDate.Value.Year, dtPkStartDate.Value.Month, 1)
+        gCallEndDate = New Date(dtPkEndDate.Value.Year, dtPkEndDate.Value.Month, 1).AddMonths(1).AddSeconds(-1)
+
+        Dim frm As New frmReportViewer
+        frm.Show()
+    End Sub
+
 #End Region
 
 #Region "Private Methods"

@@ -82,13 +82,26 @@ Module mdlStartUp
         parProc = Process.GetProcesses
 
         For Each lookupProc In parProc
-            If lookupProc.ProcessName = Process.GetCurrentProcess.ProcessName Then
+            If lookupProc.ProcessName = Process.GetCurrentProcess.ProcessName OrElse IsSameProgram(lookupProc) Then
                 If Not lookupProc.Id = Process.GetCurrentProcess.Id Then
                     lookupProc.Kill()
                 End If
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' Under Mono other copies take the runtime's process name; their command line names this
+    ''' program's file.
+    ''' </summary>
+    Private Function IsSameProgram(ByVal proc As Process) As Boolean
+        Try
+            Dim strCmdLine As String = "/proc/" & proc.Id & "/cmdline"
+            Return File.Exists(strCmdLine) AndAlso File.ReadAllText(strCmdLine).Split(ControlChars.NullChar).Any(Function(a) Path.GetFileName(a) = Path.GetFileName(System.Reflection.Assembly.GetExecutingAssembly.Location))
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
     Private Sub LoadMainForm()
         Dim frmLogin As frmLogin

@@ -10,4 +10,4 @@ server=$!
 trap 'kill $server; rm -rf "$data"' EXIT
 sleep 2
 cd tests/bin/Debug
-MONO_IOMAP=all xvfb-run -a mono xunit.console.exe Tests.dll -noshadow
+MONO_IOMAP=all timeout 1500 xvfb-run -a mono xunit.console.exe Tests.dll -noshadow

@@ -691,7 +691,7 @@ Partial Class frmMainMenu
         Me.Controls.Add(Me.MenuStrip)
         Me.Controls.Add(Me._frmMainMenu_Toolbars_Dock_Area_Top)
         Me.Controls.Add(Me._frmMainMenu_Toolbars_Dock_Area_Bottom)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.IsMdiContainer = False
         Me.MainMenuStrip = Me.MenuStrip

@@ -76,6 +76,9 @@ Public Class frmMainMenu
             ' restore from the tray never returns to minimized.
             previousWindowState = IIf(Me.WindowState = FormWindowState.Minimized, FormWindowState.Normal, Me.WindowState)
 
+            ' The previous login's timers are stopped, or they would keep polling for the new user.
+            If Not IsNothing(timerDesktopAlert) Then timerDesktopAlert.Dispose()
+            If Not IsNothing(timerDeskTopNewMessageAlert) Then timerDeskTopNewMessageAlert.Dispose()
             ' A loop time of zero or less leaves the call alert timer uncreated, so calls are not
             ' polled.
             If (ClsAppData.DesktopAlertLoopTime > 0) Then
@@ -441,6 +444,7 @@ Public Class frmMainMenu
         ' Every screen goes through here. It becomes a child window hosted in the right-hand
         ' panel of the split container, beside the navigation bar.
         frmChild.TopLevel = False
+        frmChild.Dock = DockStyle.Fill
         frmChild.Parent = SplitContainer1.Panel2
         frmChild.Text = "Window"
         frmChild.Show()
@@ -791,7 +795,8 @@ Public Class frmMainMenu
 
     Private Sub mitOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitOpen.Click
         ' Setting Maximized raises OnResize, which hides the tray icon and, through the Resize
-        ' event, lays out the current screen.
+        ' event, lays out the current screen. The taskbar button comes back as on a double-click.
+        Me.ShowInTaskbar = True
         Me.WindowState = FormWindowState.Maximized
     End Sub
 

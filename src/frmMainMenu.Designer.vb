@@ -239,7 +239,7 @@ Partial Class frmMainMenu
         Appearance1.Image = Global.My.Resources.Resources.Company_Info
         UltraExplorerBarItem2.Settings.AppearancesLarge.Appearance = Appearance1
         UltraExplorerBarItem2.Text = "Company Information"
-        UltraExplorerBarItem2.Visible = False
+        UltraExplorerBarItem2.Visible = True
         UltraExplorerBarItem3.Key = "Configurations"
         Appearance21.Image = Global.My.Resources.Resources.Configuration
         UltraExplorerBarItem3.Settings.AppearancesLarge.Appearance = Appearance21

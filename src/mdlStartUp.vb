@@ -82,11 +82,15 @@ Module mdlStartUp
         parProc = Process.GetProcesses
 
         For Each lookupProc In parProc
-            If lookupProc.ProcessName = Process.GetCurrentProcess.ProcessName OrElse IsSameProgram(lookupProc) Then
-                If Not lookupProc.Id = Process.GetCurrentProcess.Id Then
-                    lookupProc.Kill()
+            Try
+                If lookupProc.ProcessName = Process.GetCurrentProcess.ProcessName OrElse IsSameProgram(lookupProc) Then
+                    If Not lookupProc.Id = Process.GetCurrentProcess.Id Then
+                        lookupProc.Kill()
+                    End If
                 End If
-            End If
+            Catch ex As InvalidOperationException
+                ' The process ended while the list was read.
+            End Try
         Next
     End Sub
 

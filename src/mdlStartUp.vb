@@ -88,7 +88,7 @@ Module mdlStartUp
                         lookupProc.Kill()
                     End If
                 End If
-            Catch ex As InvalidOperationException
+            Catch ex As Exception
                 ' The process ended while the list was read.
             End Try
         Next

@@ -627,6 +627,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     If valueMember <> "" Then Me.ValueMember = valueMember
                 End If
                 SelectedIndex = -1
+                Text = ""
             Finally
                 _binding = False
             End Try
@@ -648,6 +649,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     End If
                 Next
                 SelectedIndex = index
+                If index < 0 Then Text = ""
             End Set
         End Property
 

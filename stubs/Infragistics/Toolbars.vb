@@ -82,7 +82,10 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Dim tool As ToolBase = t
                 If t.InstanceProps.IsFirstInGroup AndAlso menu.Items.Count > 0 Then menu.Items.Add(New ToolStripSeparator)
                 Dim mi As New ToolStripMenuItem(t.SharedProps.Caption) With {.Name = t.Key}
-                AddHandler mi.Click, Sub() tool.Manager.OnToolClick(New ToolClickEventArgs(tool))
+                AddHandler mi.Click, Sub()
+                                         menu.Close()
+                                         tool.Manager.OnToolClick(New ToolClickEventArgs(tool))
+                                     End Sub
                 menu.Items.Add(mi)
             Next
             AddHandler menu.Closed, Sub() menu.BeginInvoke(New MethodInvoker(AddressOf menu.Dispose))

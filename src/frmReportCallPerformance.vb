@@ -65,7 +65,7 @@ Public Class frmReportCallPerformance
 
         CallTimeSpan = StartDate.Subtract(dtPkEndDate.Value)
 
-        If CallTimeSpan.Hours > 0 Then
+        If CallTimeSpan.TotalHours > 0 Then
             vIsFormValid = False
             MsgBox("Start DateTime is greater than End Date Time !", vbCritical, "Invalid Date")
         End If

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmDepartmentView
+Partial Class frmLookupView
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -58,15 +58,15 @@ Partial Class frmDepartmentView
         Me.dg.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
         Me.gridNav.Location = New System.Drawing.Point(12, 464)
         '
-        'frmDepartmentView
+        'frmLookupView
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(624, 500)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.UltraGroupBox1, Me.dg, Me.gridNav})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
-        Me.Name = "frmDepartmentView"
-        Me.Text = "frmDepartmentView"
+        Me.Name = "frmLookupView"
+        Me.Text = "frmLookupView"
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.UltraGroupBox1.ResumeLayout(False)
         Me.UltraGroupBox1.PerformLayout()

@@ -63,7 +63,7 @@ Public Class frmAttachmentEdit
         Try
 
 
-            Dim strArray As String() = Split(txtFileName.Text, "\")
+            Dim strArray As String() = txtFileName.Text.Split("\"c, "/"c)
 
             ' The storage root is the third column of the first row returned for gstrSavePath; it
             ' is created if missing before the per-contact folder is added under it.

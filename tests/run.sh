@@ -3,6 +3,7 @@
 set -e
 cd "$(dirname "$0")/.."
 dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
+rm -f tests/bin/Debug/Tests.dll.config
 dotnet build tests/Tests.vbproj -v q -nologo
 data=$(mktemp -d)
 mono stubs/SqlServer/bin/Debug/SqlServer.exe --data "$data" &

@@ -1,53 +1,19 @@
-Imports Infragistics.Win.UltraWinGrid
-
 ''' <summary>
-''' The attachment types: search, add and rename through frmAttachmentTypeEdit, and delete (refused
-''' while an attachment has it).
+''' The attachment types (one an attachment has is not deleted), added and renamed through frmAttachmentTypeEdit.
 ''' </summary>
 Public Class frmAttachmentTypeView
-
-    Private frmParent As Form
+    Inherits frmLookupView
 
     Public Sub New()
-        InitializeComponent()
+        MyBase.New("AttachmentType", "Attachment Type")
     End Sub
 
     Public Sub New(ByRef frm As Form)
-        InitializeComponent()
-        LoadList()
-        frmParent = frm
-    End Sub
-
-    Private Sub frmAttachmentTypeView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        frmLookupEdit.FitList(Me, frmParent, UltraGroupBox1, dg, gridNav)
-    End Sub
-
-    Private Sub LoadList() Handles btnSearch.Click, gridNav.RefreshClick
-        dg.DataSource = LookupGetDataset("AttachmentType", txtSearch.Text)
-        dg.DataBind()
-    End Sub
-
-    Private Sub dg_InitializeLayout(ByVal sender As Object, ByVal e As InitializeLayoutEventArgs) Handles dg.InitializeLayout
-        dg.DisplayLayout.Bands(0).Columns(0).Hidden = True
-        dg.DisplayLayout.Bands(0).Columns(1).Header.Caption = "Attachment Type"
-    End Sub
-
-    ''' <summary>The selected row's ID; 0, with a message, when no row is selected.</summary>
-    Private Function SelectedID() As Long
-        lblErrorInfo.Text = If(IsNothing(dg.ActiveRow), "Please select a row.", "")
-        Return If(IsNothing(dg.ActiveRow), 0, CLng(dg.ActiveRow.Cells(0).Value))
-    End Function
-
-    Private Sub gridNav_NewClick() Handles gridNav.NewClick
-        EditRow(0)
-    End Sub
-
-    Private Sub gridNav_EditClick() Handles gridNav.EditClick
-        If SelectedID() > 0 Then EditRow(SelectedID())
+        MyBase.New("AttachmentType", "Attachment Type", frm)
     End Sub
 
     ''' <summary>The first commit's edit dialog adds (ID 0) or renames the row.</summary>
-    Private Sub EditRow(ByVal lngID As Long)
+    Protected Overrides Sub EditRow(ByVal lngID As Long)
         lblErrorInfo.Text = ""
         gAttachmentTypeID = lngID
         Using frm As New frmAttachmentTypeEdit
@@ -56,12 +22,4 @@ Public Class frmAttachmentTypeView
         gAttachmentTypeID = 0
         LoadList()
     End Sub
-
-    Private Sub gridNav_DeleteClick() Handles gridNav.DeleteClick
-        If SelectedID() > 0 AndAlso MsgBox("Delete the selected attachment type?", MsgBoxStyle.OkCancel, "Delete") = MsgBoxResult.Ok Then
-            lblErrorInfo.Text = LookupDelete("AttachmentType", SelectedID())
-            LoadList()
-        End If
-    End Sub
-
 End Class

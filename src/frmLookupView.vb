@@ -1,8 +1,8 @@
 Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>
-''' A lookup list screen (company types, departments, salutations, privileges): search, add, rename
-''' and delete. LookupSave and LookupDelete say what they refuse, and the screen shows it.
+''' A lookup list screen (company, address and attachment types, departments, salutations,
+''' privileges): search, add, rename and delete. LookupSave and LookupDelete say what they refuse, and the screen shows it.
 ''' </summary>
 Public Class frmLookupView
 
@@ -50,7 +50,7 @@ Public Class frmLookupView
         If SelectedID() > 0 Then EditRow(SelectedID())
     End Sub
 
-    Private Sub EditRow(ByVal lngID As Long)
+    Protected Overridable Sub EditRow(ByVal lngID As Long)
         lblErrorInfo.Text = ""
         Dim strName As String = If(lngID = 0, "", dg.ActiveRow.Cells(1).Value.ToString)
         If frmLookupEdit.Ask(m_strCaption, strName, Function(s) LookupSave(m_strLookup, lngID, s)) Then LoadList()

@@ -26,7 +26,7 @@ Public Class frmConfigurationView
         Dim dt As New DataTable
         dt.Columns.Add("Setting")
         dt.Columns.Add("Value")
-        ' Read from the file itself: under Mono, ReadSetting keeps the values of the program's start.
+        ' Every key of the program's config file.
         Dim objSettings As System.Configuration.KeyValueConfigurationCollection = System.Configuration.ConfigurationManager.OpenExeConfiguration(System.Configuration.ConfigurationUserLevel.None).AppSettings.Settings
         For Each strKey As String In objSettings.AllKeys
             dt.Rows.Add(strKey, objSettings(strKey).Value)

@@ -51,7 +51,8 @@ Public Class ClsAppData
     ''' </summary> 
     Public Shared Property DesktopNewMessageAlertLoopTimeInMins() As Double
         Get
-            Return CType(System.Configuration.ConfigurationManager.AppSettings("DesktopNewMessageAlertLoopTime"), Double) * 60000 'We want minutes * 60000 miliseconds
+            ' The shared key holds seconds, so the interval is seconds * 1000 milliseconds.
+            Return CType(System.Configuration.ConfigurationManager.AppSettings("DesktopNewMessageAlertLoopTime"), Double) * 1000
         End Get
         Set(ByVal value As Double)
             ' The shared key holds seconds, so minutes are multiplied by 60 before saving: 2

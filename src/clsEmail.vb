@@ -81,9 +81,9 @@ Public Class clsEmail
 
             Dim Client As New SmtpClient(strServer)
 
-            strPassword = objSecurity.DESDecryptString(strPassword)
+            Dim strPlainPassword As String = objSecurity.DESDecryptString(strPassword)
 
-            Client.Credentials = New System.Net.NetworkCredential(strUser, strPassword)
+            Client.Credentials = New System.Net.NetworkCredential(strUser, strPlainPassword)
             Client.Send(Message)
 
             Result = Error_codes.No_Error

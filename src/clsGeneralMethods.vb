@@ -18,7 +18,7 @@ Public Class clsGeneralMethods
         Dim fs As System.IO.FileStream = Nothing
         Dim Image1Bytes() As Byte
         Try
-            fs = New System.IO.FileStream(strFileName, FileMode.Open)
+            fs = New System.IO.FileStream(strFileName, FileMode.Open, FileAccess.Read)
             Dim fi As New FileInfo(strFileName)
             Dim numBytes As Integer = Convert.ToInt32(fi.Length)
             'read the bytes
@@ -43,7 +43,8 @@ Public Class clsGeneralMethods
         Dim mstream As MemoryStream
         Try
             mstream = New MemoryStream(bytePicture)
-            buf1 = System.Drawing.Image.FromStream(mstream)
+            ' Copied into a bitmap of its own, as an image read from a stream needs that stream open.
+            buf1 = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(mstream))
         Catch ex As Exception
             MessageBox.Show("GetImageFromByteArray :" & ex.Message)
         Finally

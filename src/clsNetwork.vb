@@ -15,7 +15,7 @@ Public Class clsNetwork
         dt.Columns.Add(column)
 
         Dim strCurrentIP As String
-        strCurrentIP = System.Net.Dns.GetHostAddresses(strServerName)(0).ToString
+        strCurrentIP = System.Net.Dns.GetHostAddresses(strServerName).First(Function(a) a.AddressFamily = Sockets.AddressFamily.InterNetwork).ToString
 
         Dim arrIP() As String
         arrIP = Split(strCurrentIP, ".")

@@ -22,6 +22,9 @@ Public Class clsSecurity
     Private mCSPKey() As Byte = ByteConverter.GetBytes("<DESKEY>") '8 chars = 8 bytes = 64 bits
     Private mCSPIV() As Byte = ByteConverter.GetBytes("<DES_IV>")
 
+    'one RSA key pair per instance, so RSADecrypt undoes RSAEncrypt
+    Private mRSACSP As New System.Security.Cryptography.RSACryptoServiceProvider
+
     '*******************************************************************************'
     ' Encrypt String using Cryptograhy Services Provider (DESCryptoServiceProvider)'
     '*******************************************************************************'
@@ -133,20 +136,20 @@ default_handler:
             Dim bytBuff() As Byte = ByteConverter.GetBytes(strData)
             Dim bytBuffOut() As Byte
 
-            Dim CSP As New System.Security.Cryptography.RSACryptoServiceProvider
+            Dim CSP As System.Security.Cryptography.RSACryptoServiceProvider = mRSACSP
 
             'encrypt data buffer
             bytBuffOut = CSP.Encrypt(bytBuff, False)
 
-            'convert back to string for easy data passing
-            RSAEncrypt = ByteConverter.GetString(bytBuffOut)
+            'convert to Base64 for easy data passing, which keeps every cipher byte
+            RSAEncrypt = Convert.ToBase64String(bytBuffOut)
 
 
         Catch exc As Exception
             clsGeneralMethods.WriteToLogFile("clsSecurity:RSAEncrypt", vbCrLf & "Exception Number: " & Err.Number.ToString() & vbCrLf & "Exception Information :" & exc.ToString())
         End Try
 
-        Return strData
+        Return RSAEncrypt
 
     End Function
 
@@ -159,9 +162,9 @@ default_handler:
         Try
 
             Dim ByteConverter As New System.Text.ASCIIEncoding
-            Dim bytBuff() As Byte = ByteConverter.GetBytes(strData)
+            Dim bytBuff() As Byte = Convert.FromBase64String(strData)
             Dim bytBuffOut() As Byte
-            Dim CSP As New System.Security.Cryptography.RSACryptoServiceProvider
+            Dim CSP As System.Security.Cryptography.RSACryptoServiceProvider = mRSACSP
 
             'decrypt data buffer
             bytBuffOut = CSP.Decrypt(bytBuff, False)
@@ -174,7 +177,7 @@ default_handler:
             clsGeneralMethods.WriteToLogFile("clsSecurity:RSADecrypt", vbCrLf & "Exception Number: " & Err.Number.ToString() & vbCrLf & "Exception Information :" & exc.ToString())
         End Try
 
-        Return strData
+        Return RSADecrypt
 
     End Function
 

@@ -153,7 +153,7 @@ Public Class clsUtility
 
     Public Shared Function ValidateEmailAddress(ByVal strEmailAddress As String) As Boolean
         strEmailAddress = Trim(strEmailAddress)
-        Return Regex.IsMatch(strEmailAddress, "^[\w\.\-]+@[a-zA-Z0-9\-]+(\.[a-zA-Z0-9\-]{1,})*(\.[a-zA-Z]{2,3}){1,2}$")
+        Return Regex.IsMatch(strEmailAddress, "^[\w\.\-]+@[a-zA-Z0-9\-]+(\.[a-zA-Z0-9\-]{1,})*(\.[a-zA-Z]{2,}){1,2}$")
     End Function
 
 #End Region

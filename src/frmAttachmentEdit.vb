@@ -88,9 +88,9 @@ Public Class frmAttachmentEdit
         End Try
 
         Try
-            ' If no path was built above, this copy throws as well, so every failure ends with an
-            ' empty return value.
-            File.Copy(txtFileName.Text, strPath, True)
+            ' If no path was built above, this throws as well, so every failure ends with an
+            ' empty return value. A file already in the contact's folder is not copied onto itself.
+            If String.Compare(Path.GetFullPath(txtFileName.Text), Path.GetFullPath(strPath), True) <> 0 Then File.Copy(txtFileName.Text, strPath, True)
         Catch Ex As Exception
             ' An empty string is the failure signal that btnSaveExit checks before touching the
             ' database.
@@ -193,6 +193,7 @@ Public Class frmAttachmentEdit
         Dim frmAttachment As Form
         frmAttachment = New frmAttachmentTypeEdit
         frmAttachment.ShowDialog()
+        frmAttachment.Dispose()
         ' Reloaded after the type editor closes so newly added types can be picked.
         PopulateAttachmentType()
     End Sub

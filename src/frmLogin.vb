@@ -113,6 +113,8 @@ Public Class frmLogin
                 txtPassword.Text = ""
             End If
         Catch ex As Exception
+            gResult = 0
+            MsgBox("Error: " & ex.Message, vbCritical, "Error Logon")
         End Try
 
     End Sub

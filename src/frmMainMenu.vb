@@ -163,8 +163,8 @@ Public Class frmMainMenu
 
     Private Sub OnTimedDesktopAlert()
         Try
-            ' The timer is stopped during the check and restarted after it, so a slow query cannot
-            ' let ticks overlap.
+            ' The timer is stopped during the check and restarted after it, even when the check
+            ' fails, so a slow query cannot let ticks overlap.
             timerDesktopAlert.Stop()
             ' The alert is shown only once the snooze time is strictly in the past, which is when
             ' Compare returns a negative value.
@@ -175,9 +175,10 @@ Public Class frmMainMenu
                 ' finished, database query included.
                 Me.Invoke(ShowAlertDelegate)
             End If
-            timerDesktopAlert.Start()
         Catch ex As Exception
             clsGeneralMethods.WriteToLogFile("OnTimeDesktopAlert", ex.Message)
+        Finally
+            timerDesktopAlert.Start()
         End Try
     End Sub
 
@@ -188,9 +189,10 @@ Public Class frmMainMenu
                 Dim ShowAlertDelegate As New MakeDelegate(AddressOf Me.ShowNewMessageAlert)
                 Me.Invoke(ShowAlertDelegate)
             End If
-            timerDeskTopNewMessageAlert.Start()
         Catch ex As Exception
             clsGeneralMethods.WriteToLogFile("OnTimedDesktopNewMessageAlert", ex.Message)
+        Finally
+            timerDeskTopNewMessageAlert.Start()
         End Try
     End Sub
 
@@ -557,7 +559,7 @@ Public Class frmMainMenu
 
     End Sub
 
-    Private Sub toolbarManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles toolbarManager.ToolClick
+    Private Sub toolbarManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
         Select Case e.Tool.Key()
 
             Case "Snooze10s"
@@ -640,14 +642,14 @@ Public Class frmMainMenu
 
     End Sub
 
-    Private Sub alertWindow_DropDownButtonClicked(ByVal sender As Object, ByVal e As Infragistics.Win.Misc.DropDownButtonClickedEventArgs) Handles alertWindow.DropDownButtonClicked
+    Private Sub alertWindow_DropDownButtonClicked(ByVal sender As Object, ByVal e As Infragistics.Win.Misc.DropDownButtonClickedEventArgs)
         Dim popupmenu1 As Infragistics.Win.UltraWinToolbars.PopupMenuTool = CType(toolbarManager.Tools("PopupMenu1"), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
         ' The popup opens at the bottom-left corner of the drop-down button and is owned by the
         ' alert window that raised it.
         popupmenu1.ShowPopup(New System.Drawing.Point(e.ButtonScreenRect.Left, e.ButtonScreenRect.Bottom), e.WindowInfo.DesktopAlertWindow())
     End Sub
 
-    Private Sub alertNewMessage_DropDownButtonClicked(ByVal sender As Object, ByVal e As Infragistics.Win.Misc.DropDownButtonClickedEventArgs) Handles alertNewMessage.DropDownButtonClicked
+    Private Sub alertNewMessage_DropDownButtonClicked(ByVal sender As Object, ByVal e As Infragistics.Win.Misc.DropDownButtonClickedEventArgs)
         Dim popupmenu1 As Infragistics.Win.UltraWinToolbars.PopupMenuTool = CType(toolbarManager.Tools("PopupMenu1"), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
         popupmenu1.ShowPopup(New System.Drawing.Point(e.ButtonScreenRect.Left, e.ButtonScreenRect.Bottom), e.WindowInfo.DesktopAlertWindow())
     End Sub
@@ -836,10 +838,10 @@ Public Class frmMainMenu
 
     Private Sub mitDBSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitDBSettings.Click
         Try
-            ' Errors from the database settings check are discarded here, while the File menu
-            ' version of this command logs them.
+            ' Errors from the database settings check are logged, as the File menu version does.
             mdlStartUpCheckFirstTimeRun.CheckFirstTimeRun(True)
         Catch ex As Exception
+            clsGeneralMethods.WriteToLogFile("Database Settings Tray Menu", ex.Message)
         End Try
     End Sub
 

@@ -57,11 +57,11 @@ Public Class frmMessageInbox
         If Not IsNothing(dgMessages.ActiveRow) Then
             With dgMessages.ActiveRow
                 Try
-                    txtMessage.Text = (.Cells("Message").Value).ToString
-                    lblTitle.Text = (.Cells("Title").Value).ToString
+                    txtMessage.Text = Convert.ToString(.Cells("Message").Value)
+                    lblTitle.Text = Convert.ToString(.Cells("Title").Value)
                     ' The status text is compared without regard to case. Any value other than
                     ' "completed" counts as unprocessed.
-                    If (.Cells("Status").Value).ToString.ToLower = "completed" Then
+                    If Convert.ToString(.Cells("Status").Value).ToLower = "completed" Then
                         cbxCompleted.Checked = True
                     Else
                         cbxCompleted.Checked = False
@@ -84,6 +84,7 @@ Public Class frmMessageInbox
     Private Sub cbxCompleted_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxCompleted.CheckedChanged
         If Not IsNothing(dgMessages.ActiveRow) Then
             With dgMessages.ActiveRow
+                Dim objOldStatus As Object = .Cells("Status").Value
                 Try
 
 
@@ -104,7 +105,9 @@ Public Class frmMessageInbox
 
                     objMessage.Update()
                 Catch ex As Exception
-                    SetTextResult("Please Select Message!", Color.Red)
+                    ' Nothing was saved, so the cell shows the status it had.
+                    .Cells("Status").Value = objOldStatus
+                    SetTextResult("Error: " & ex.Message, Color.Red)
                 End Try
 
             End With

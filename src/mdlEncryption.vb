@@ -7,6 +7,8 @@ Module mdlEncryption
     '  8 byte security initialisation vector.
     Private mCSPIV As Byte() = ByteConverter.GetBytes("CHANGEIV")
     Private mCSP As System.Security.Cryptography.SymmetricAlgorithm
+    '  One RSA key pair for the module, so RSADecrypt undoes RSAEncrypt.
+    Private mRSA As New System.Security.Cryptography.RSACryptoServiceProvider
 
     Public Function DESEncryptString(ByVal strData As String) As String
         Dim strEncrypted As String = ""
@@ -106,18 +108,18 @@ Module mdlEncryption
 
             byOriginal = ByteConverter.GetBytes(strData)
 
-            ' Create an instance of the RSA algorithm.
-            Dim RSA As System.Security.Cryptography.RSACryptoServiceProvider = New System.Security.Cryptography.RSACryptoServiceProvider
+            ' Use the module's instance of the RSA algorithm.
+            Dim RSA As System.Security.Cryptography.RSACryptoServiceProvider = mRSA
 
             ' Encrypt the original data without OAEP padding.
             byEncrypted = RSA.Encrypt(byOriginal, False)
 
-            ' Convert the encrypted information into "text"
-            RSAEncrypt = ByteConverter.GetString(byEncrypted)
+            ' Convert the encrypted information into Base64 "text", which keeps every byte
+            RSAEncrypt = Convert.ToBase64String(byEncrypted)
         Catch ex As Exception
         End Try
 
-        Return strData
+        Return RSAEncrypt
     End Function
 
     Public Function RSADecrypt(ByVal strData As String) As String
@@ -127,10 +129,10 @@ Module mdlEncryption
             Dim byOriginal() As Byte
             Dim byDecrypted() As Byte
 
-            byOriginal = ByteConverter.GetBytes(strData)
+            byOriginal = Convert.FromBase64String(strData)
 
-            ' Create an instance of the RSA algorithm.
-            Dim RSA As System.Security.Cryptography.RSACryptoServiceProvider = New System.Security.Cryptography.RSACryptoServiceProvider
+            ' Use the module's instance of the RSA algorithm.
+            Dim RSA As System.Security.Cryptography.RSACryptoServiceProvider = mRSA
 
             ' Decrypt the original data without OAEP padding.
             byDecrypted = RSA.Decrypt(byOriginal, False)
@@ -140,7 +142,7 @@ Module mdlEncryption
         Catch ex As Exception
         End Try
 
-        Return strData
+        Return RSADecrypt
     End Function
 #End Region
 

@@ -152,8 +152,9 @@ Module mdlStartUpCheckFirstTimeRun
                         strSQLScript = GetFileContents(arrFiles(i))
 
                         If strSQLScript.Length > 0 Then
-                            strSQLScript = strSQLScript.Replace("GO", vbNewLine)
-                            SQLHelper.ExecuteNonQuery(CnnStr, CommandType.Text, strSQLScript)
+                            For Each strBatch As String In SplitBatches(strSQLScript)
+                                SQLHelper.ExecuteNonQuery(CnnStr, CommandType.Text, strBatch)
+                            Next
                         Else
                             blnResult = False
                         End If
@@ -161,6 +162,8 @@ Module mdlStartUpCheckFirstTimeRun
                         Exit For
                     End If
                 Next
+                'no creation script among the files
+                If strSQLScript.Length = 0 Then blnResult = False
             Else
                 'No files
                 blnResult = False
@@ -203,10 +206,11 @@ Module mdlStartUpCheckFirstTimeRun
                         strSQLScript = GetFileContents(arrFiles(i))
 
                         If strSQLScript.Length > 0 Then
-                            strSQLScript = strSQLScript.Replace("GO", vbNewLine)
                             strSQLScript = strSQLScript.Replace(gStrPresetDBFilePath, gStrDBFilePath)
                             strSQLScript = strSQLScript.Replace(gStrPresetDBLogPath, gStrDBLogPath)
-                            SQLHelper.ExecuteNonQuery(CnnStr, CommandType.Text, strSQLScript)
+                            For Each strBatch As String In SplitBatches(strSQLScript)
+                                SQLHelper.ExecuteNonQuery(CnnStr, CommandType.Text, strBatch)
+                            Next
                         Else
                             blnResult = False
                         End If
@@ -214,6 +218,8 @@ Module mdlStartUpCheckFirstTimeRun
                         Exit For
                     End If
                 Next
+                'no creation script among the files
+                If strSQLScript.Length = 0 Then blnResult = False
             Else
                 'No files
                 blnResult = False
@@ -246,8 +252,9 @@ Module mdlStartUpCheckFirstTimeRun
                     strSQLScript = GetFileContents(arrFiles(i))
 
                     If strSQLScript.Length > 0 Then
-                        strSQLScript = strSQLScript.Replace("GO", vbNewLine)
-                        SQLHelper.ExecuteNonQuery(CnnStr, CommandType.Text, strSQLScript)
+                        For Each strBatch As String In SplitBatches(strSQLScript)
+                            SQLHelper.ExecuteNonQuery(CnnStr, CommandType.Text, strBatch)
+                        Next
                         ConnectionString = CnnStr
                     Else
                         blnResult = False
@@ -265,6 +272,13 @@ Module mdlStartUpCheckFirstTimeRun
 
         Return blnResult
 
+    End Function
+
+    ''' <summary>
+    ''' The batches of a script: the text between lines that hold only GO, the batch separator.
+    ''' </summary>
+    Function SplitBatches(ByVal strSQLScript As String) As String()
+        Return System.Text.RegularExpressions.Regex.Split(strSQLScript, "^[ \t]*GO[ \t]*\r?$", System.Text.RegularExpressions.RegexOptions.Multiline Or System.Text.RegularExpressions.RegexOptions.IgnoreCase).Where(Function(s) s.Trim.Length > 0).ToArray
     End Function
 
     Function GetFileContents(ByVal FullPath As String) As String

@@ -138,4 +138,27 @@ Public Class CallsTests
         Answer(Sub() RunPrivate(frm, "DeleteMessage"))
         Assert.Null(clsDatabaseFunctions.GetCallMessage(msg.MessageID))
     End Sub
+
+    <Fact>
+    Public Sub CallAlertTimerEndsAtReLoginAndOutlivesAFailedCheck()
+        Setup()
+        Dim field = GetType(frmMainMenu).GetField("timerDesktopAlert", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim frm As New frmMainMenu
+        Try
+            frm.Show()
+            Dim timerFirst As Timers.Timer = CType(field.GetValue(Nothing), Timers.Timer)
+            Assert.True(timerFirst.Enabled)
+            RunPrivate(frm, "frmMainParent_Load", Nothing, EventArgs.Empty)
+            Dim timerSecond As Timers.Timer = CType(field.GetValue(Nothing), Timers.Timer)
+            Assert.False(timerFirst.Enabled)
+            Assert.True(timerSecond.Enabled)
+            ' The database is out of reach during a check: the next check still comes.
+            ApplicationVariables.gStringConnection = ApplicationVariables.gStringConnection.Replace(ApplicationVariables.gStrDatabaseName, "NoSuchDatabase")
+            RunPrivate(frm, "OnTimedDesktopAlert")
+            Assert.True(timerSecond.Enabled)
+        Finally
+            CType(field.GetValue(Nothing), Timers.Timer).Dispose()
+            frm.Dispose()
+        End Try
+    End Sub
 End Class

@@ -101,6 +101,11 @@ Public Class ContactsTests
             Assert.Equal(1, frmContact.dgAttachment.Rows.Count)
             Assert.EndsWith(Path.GetFileName(strFile), frmContact.dgAttachment.Rows(0).Cells("AttachmentFileName").Value.ToString)
         Next
+        ' Saving again without picking another file keeps the one already in the contact's folder.
+        Dim frmAgain As New frmAttachmentEdit
+        frmAgain.Show()
+        Assert.Empty(Answer(Sub() RunPrivate(frmAgain, "btnSaveExit_Click", frmAgain, EventArgs.Empty)))
+        Assert.True(frmAgain.IsDisposed)
         Directory.Delete(strRoot, True)
     End Sub
 

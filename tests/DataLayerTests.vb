@@ -71,4 +71,15 @@ Public Class DataLayerTests
         Assert.Equal("2", stats.lblTIncompleteDaily.Text)
         Assert.Equal("1", stats.lblMyIncompleteMessages.Text)
     End Sub
+
+    <Fact>
+    Public Sub RsaDecryptGivesBackWhatRsaEncryptHid()
+        Dim objSecurity As New clsSecurity
+        Dim strHidden As String = objSecurity.RSAEncrypt("call back at 5")
+        Assert.NotEqual("call back at 5", strHidden)
+        Assert.Equal("call back at 5", objSecurity.RSADecrypt(strHidden))
+        strHidden = mdlEncryption.RSAEncrypt("call back at 5")
+        Assert.NotEqual("call back at 5", strHidden)
+        Assert.Equal("call back at 5", mdlEncryption.RSADecrypt(strHidden))
+    End Sub
 End Class

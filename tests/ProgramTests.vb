@@ -42,6 +42,9 @@ Public Class ProgramTests
         clsDatabaseFunctions.DbExecute("UPDATE [xUsers] SET [UserIsActive] = 0")
         Assert.Equal({"Error Incorrect Logon"}, TryLogin("admin", "admin"))
         Assert.Null(ApplicationVariables.CurrentUser)
+        ApplicationVariables.gStringConnection = ApplicationVariables.gStringConnection.Replace(ApplicationVariables.gStrDatabaseName, "NoSuchDatabase")
+        Assert.StartsWith("Error: ", TryLogin("admin", "admin").Single)
+        Assert.Equal(0, ApplicationVariables.gResult)
     End Sub
 
     <Fact>
@@ -102,6 +105,7 @@ Public Class ProgramTests
             Assert.Equal(CDbl(strMinutes) * 60000, ClsAppData.DesktopAlertLoopTime)
             Assert.Equal(CDbl(strMinutes), ClsAppData.DesktopAlertLoopTimeInMinute)
             Assert.Equal(CDbl(strSeconds) * 1000, ClsAppData.DesktopNewMessageAlertLoopTimeInSecs)
+            Assert.Equal(CDbl(strSeconds) * 1000, ClsAppData.DesktopNewMessageAlertLoopTimeInMins)
             ClsAppData.DesktopNewMessageAlertLoopTimeInMins = 2
             Assert.Equal("120", clsAppconfigSettings.ReadSetting("DesktopNewMessageAlertLoopTime"))
             ClsAppData.DesktopAlertLoopTime = 5

@@ -100,4 +100,16 @@ Public Class StartUpTests
         Assert.Contains("FILENAME = N'" & ApplicationVariables.gStrPresetDBFilePath & "\", strScript)
         Assert.Contains("FILENAME = N'" & ApplicationVariables.gStrPresetDBLogPath & "\", strScript)
     End Sub
+
+    <Fact>
+    Public Sub ScriptsRunInTheBatchesBetweenGoLines()
+        Dim strFile As String = Application.StartupPath & "\SQL Scripts\4 Regions.sql"
+        IO.File.WriteAllText(strFile, "CREATE TABLE [Region] ([RegionName] NVARCHAR(50))" & vbCrLf & "GO" & vbCrLf & "INSERT INTO [Region] VALUES (N'CHICAGO')" & vbCrLf & "go" & vbCrLf)
+        Try
+            Create()
+            Assert.Equal("CHICAGO", clsDatabaseFunctions.DbScalar("SELECT [RegionName] FROM [Region]"))
+        Finally
+            IO.File.Delete(strFile)
+        End Try
+    End Sub
 End Class

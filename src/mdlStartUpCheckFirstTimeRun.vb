@@ -245,6 +245,9 @@ Module mdlStartUpCheckFirstTimeRun
         CnnStr = "Data Source=.\SQLEXPRESS;Initial Catalog=" & gStrDatabaseName & ";Persist Security Info=True;User ID=sa;Password=CHANGE_ME"
 
         Try
+            ' A failed look for this database before it was created must not be answered again
+            ' from the connection pool.
+            SqlConnection.ClearAllPools()
             arrFiles = IO.Directory.GetFiles(Application.StartupPath & "\SQL Scripts")
 
             If arrFiles.Count > 0 Then

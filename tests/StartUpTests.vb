@@ -22,7 +22,10 @@ Public Class StartUpTests
 
     <Fact>
     Public Sub FirstRunInSingleModeCreatesTheDatabaseSavesItAndAsksForARestart()
-        NewEmptyDatabase()
+        ApplicationVariables.gStrDatabaseName = "S" & Process.GetCurrentProcess.Id & "_" & Environment.TickCount
+        ' As at the program's start, the database is looked for before it is there.
+        Assert.False(clsGeneralMethods.ConnectToDatabase("Data Source=.\SQLEXPRESS;Initial Catalog=" & ApplicationVariables.gStrDatabaseName & ";Persist Security Info=True;User ID=sa;Password=CHANGE_ME"))
+        SQLHelper.ExecuteNonQuery(Master, CommandType.Text, "CREATE DATABASE [" & ApplicationVariables.gStrDatabaseName & "]")
         ApplicationVariables.gStrFirstTimeRun = "1"
         ApplicationVariables.gStrSoftwareVersion = "Single"
         KeepingSettings(Sub()

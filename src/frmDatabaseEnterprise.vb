@@ -42,11 +42,15 @@ Public Class frmDatabaseEnterprise
         csb.UserID = txtUser.Text.Trim
         csb.Password = txtPassword.Text
         Try
+            ' As in RunCreateScriptsForSingleEnterprise, no failed look from before the creation is reused.
+            SqlConnection.ClearAllPools()
             Dim arrFiles As String() = IO.Directory.GetFiles(Application.StartupPath & "\SQL Scripts")
             Array.Sort(arrFiles)
             For Each strFile As String In arrFiles
                 If Not IO.Path.GetFileName(strFile).Contains("1") Then
-                    SQLHelper.ExecuteNonQuery(csb.ConnectionString, CommandType.Text, GetFileContents(strFile).Replace("GO", vbNewLine))
+                    For Each strBatch As String In SplitBatches(GetFileContents(strFile))
+                        SQLHelper.ExecuteNonQuery(csb.ConnectionString, CommandType.Text, strBatch)
+                    Next
                 End If
             Next
         Catch ex As Exception

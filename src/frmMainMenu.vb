@@ -47,7 +47,7 @@ Public Class frmMainMenu
 
             'Add any initialization after the InitializeComponent() call.
             ' -Initialize the alert toolbar manager
-            InitDektopAlertToolbarManager()
+            InitDesktopAlertToolbarManager()
             clsFormUtilities.RemoveCloseButton(Me)
 
         Catch ex As Exception
@@ -57,7 +57,7 @@ Public Class frmMainMenu
         End Try
     End Sub
 
-    Private Sub frmMainParent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMainMenu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim sTitle As String
             ' When the assembly title is empty, the window title falls back to the assembly name
@@ -314,7 +314,7 @@ Public Class frmMainMenu
             ' On success the current screen is disposed and the load steps run again for the new
             ' user, rebuilding menu visibility and alert timers.
             If Not IsNothing(frm) Then frm.Dispose()
-            frmMainParent_Load(Nothing, Nothing)
+            frmMainMenu_Load(Nothing, Nothing)
         Else
             ' OnFormClosing always cancels, so Close alone would only minimize. Dispose tears the
             ' form down directly.
@@ -505,7 +505,7 @@ Public Class frmMainMenu
     ''' Builds the snooze popup menu shared by both desktop alerts. It must run after
     ''' InitializeComponent, which creates toolbarManager and the alert components.
     ''' </summary>
-    Private Sub InitDektopAlertToolbarManager()
+    Private Sub InitDesktopAlertToolbarManager()
 
         'Add tools to the toolbar and to the popup menu
         Me.toolbarManager.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() _
@@ -822,7 +822,7 @@ Public Class frmMainMenu
         frmLogin.ShowDialog()
         If ApplicationVariables.gResult > 0 Then
             If Not IsNothing(frm) Then frm.Dispose()
-            frmMainParent_Load(Nothing, Nothing)
+            frmMainMenu_Load(Nothing, Nothing)
         Else
             Me.Dispose()
             Me.Close()

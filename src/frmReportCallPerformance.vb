@@ -3,7 +3,7 @@ Imports System.Windows.Forms.Form
 
 Public Class frmReportCallPerformance
 
-    Private Sub frmPerformanceReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmReportCallPerformance_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         PopulateCompanyCombo()
         gCallStartDate = Format(Today.Date, "yyyy-MM-dd 00:00:00")
@@ -94,7 +94,7 @@ Public Class frmReportCallPerformance
         gCallStartDate = Format(dtPkStartDate.Value.Date, "yyyy-MM-dd 00:00:00")
     End Sub
 
-    Private Sub dtPickerEndDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtPkEndDate.ValueChanged
+    Private Sub dtPkEndDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtPkEndDate.ValueChanged
         ' The end is moved to 23:59:59, so a one-day range covers the whole day.
         gCallEndDate = Format(dtPkEndDate.Value.Date, "yyyy-MM-dd 23:59:59")
     End Sub

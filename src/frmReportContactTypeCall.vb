@@ -2,7 +2,7 @@ Imports PhoneMonitoringBF
 
 Public Class frmReportContactTypeCall
 
-    Private Sub frmReportPrinciple_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmReportContactTypeCall_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         gCallStartDate = Format(Today.Date, "yyyy-MM-dd 00:00:00")
         gCallEndDate = Format(Today.Date, "yyyy-MM-dd 23:59:59")
         gRptFileName = "Reports\rptContactTypeCall.rpt"

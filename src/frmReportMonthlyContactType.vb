@@ -7,7 +7,7 @@ Partial Public Class frmReportMonthlyContactType
 
 #Region "Form Events"
 
-    Private Sub frmReportPerformanceCompare_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmReportMonthlyContactType_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Me.InitSearchCriteria()
 

@@ -53,7 +53,7 @@ Public Class frmReportReferral
         End If
     End Sub
 
-    Private Sub dtPickerEndDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtPkEndDate.ValueChanged
+    Private Sub dtPkEndDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtPkEndDate.ValueChanged
         gCallEndDate = CDate(Format(dtPkEndDate.Value.Date, "yyyy-MM-dd 23:59:59"))
 
         If chkSelectAll.Checked Then

@@ -148,7 +148,7 @@ Public Class CallsTests
             frm.Show()
             Dim timerFirst As Timers.Timer = CType(field.GetValue(Nothing), Timers.Timer)
             Assert.True(timerFirst.Enabled)
-            RunPrivate(frm, "frmMainParent_Load", Nothing, EventArgs.Empty)
+            RunPrivate(frm, "frmMainMenu_Load", Nothing, EventArgs.Empty)
             Dim timerSecond As Timers.Timer = CType(field.GetValue(Nothing), Timers.Timer)
             Assert.False(timerFirst.Enabled)
             Assert.True(timerSecond.Enabled)

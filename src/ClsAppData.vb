@@ -139,8 +139,6 @@ Public Class ClsAppData
             ' Without this refresh, later AppSettings reads return the cached value from before
             ' the save.
             ConfigurationManager.RefreshSection("appSettings")
-
-            Dim objConfig As String = ConfigurationManager.AppSettings(strKeyName)
         Catch ex As Exception
             ' Any failure is reported as a missing key and the original exception is dropped. Keys
             ' are never added, so each one must already exist in the config file.

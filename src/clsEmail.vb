@@ -102,7 +102,6 @@ Public Class clsEmail
         Dim objServices As ServiceController() = ServiceController.GetServices()
         Dim objService As ServiceController = Nothing
         Dim blnFound As Boolean = False
-        Dim strCleaned As String = ""
 
         For Each objService In objServices
             If objService.ServiceName.ToLower = "smtpsvc" Then

@@ -155,7 +155,7 @@ Public Class clsGeneralMethods
         Dim swLog As StreamWriter = Nothing
         Try
             ' Build the Logfile name.
-            LogFolder = Application.StartupPath & "\Log_" & Format(Today(), "dd-MM-yy").ToString() & ".txt"
+            LogFolder = Application.StartupPath & "\Log_" & Format(Today(), "dd-MM-yy") & ".txt"
             fsLog = New FileStream(LogFolder, FileMode.OpenOrCreate, FileAccess.ReadWrite)
             swLogDummy = New StreamWriter(fsLog)
             ' Create a new Logfile if none exists.

@@ -132,14 +132,11 @@ default_handler:
 
         'encrypts a string
         Try
-            Dim ByteConverter As New System.Text.ASCIIEncoding
             Dim bytBuff() As Byte = ByteConverter.GetBytes(strData)
             Dim bytBuffOut() As Byte
 
-            Dim CSP As System.Security.Cryptography.RSACryptoServiceProvider = mRSACSP
-
             'encrypt data buffer
-            bytBuffOut = CSP.Encrypt(bytBuff, False)
+            bytBuffOut = mRSACSP.Encrypt(bytBuff, False)
 
             'convert to Base64 for easy data passing, which keeps every cipher byte
             RSAEncrypt = Convert.ToBase64String(bytBuffOut)
@@ -161,13 +158,11 @@ default_handler:
         'decrypts a string
         Try
 
-            Dim ByteConverter As New System.Text.ASCIIEncoding
             Dim bytBuff() As Byte = Convert.FromBase64String(strData)
             Dim bytBuffOut() As Byte
-            Dim CSP As System.Security.Cryptography.RSACryptoServiceProvider = mRSACSP
 
             'decrypt data buffer
-            bytBuffOut = CSP.Decrypt(bytBuff, False)
+            bytBuffOut = mRSACSP.Decrypt(bytBuff, False)
 
             'convert back to string for easy data passing
             RSADecrypt = ByteConverter.GetString(bytBuffOut)

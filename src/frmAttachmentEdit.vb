@@ -9,7 +9,7 @@ Public Class frmAttachmentEdit
 
     Private Sub PopulateAttachmentType()
         Try
-            Dim dsTemp As New DataSet
+            Dim dsTemp As DataSet
             dsTemp = clsDatabaseFunctions.AttachmentTypeGetDataset("", True)
             cmdType.DataSource = dsTemp
             cmdType.ValueMember = "AttachmentTypeID"
@@ -43,7 +43,7 @@ Public Class frmAttachmentEdit
             End If
 
             'get dataset and populate
-            Dim ds As New DataSet
+            Dim ds As DataSet
             ds = clsDatabaseFunctions.AttachmentGetDataset(intAttachmentID)
             If ds.Tables(0).Rows.Count > 0 Then
                 txtFileName.Text = ds.Tables(0).Rows(0).Item("AttachmentFileName")

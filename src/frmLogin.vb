@@ -50,7 +50,6 @@ Public Class frmLogin
             Dim xUsersCollection As PhoneMonitoringBO.xUsersCollection
             xUsersCollection = New PhoneMonitoringBO.xUsersCollection
             xUsersCollection.Fill()
-            Dim intUsersCount As Integer = xUsersCollection.Count
 
             Dim ExistingRow = From uRow As PhoneMonitoringBF.xUsersDataSet.xUsersRow In xUsersCollection.xUsersDataTable
                              Where (uRow.UserName = txtUsername.Text) And (uRow.UserPassword = txtPassword.Text) And uRow.UserIsActive
@@ -61,7 +60,7 @@ Public Class frmLogin
                 gResult = 1
                 CurrentUser = New xUsers(ExistingRow(0))
                 '---------------get the default values for the application-----
-                Dim rsValues As New Data.DataSet
+                Dim rsValues As Data.DataSet
                 rsValues = clsDatabaseFunctions.DefaultGetDataset("SmtpServer")
                 If Not rsValues Is Nothing Then
                     If Not rsValues.Tables(0) Is Nothing Then
@@ -141,7 +140,6 @@ Public Class frmLogin
         My.Application.Info.Version.ToString)
 
         If m_blnIsLogOut = True Then
-            m_blnIsLogOut = True
             Exit Sub
         End If
         If clsAppconfigSettings.ReadSetting("UserName") Is Nothing = False Then

@@ -67,7 +67,7 @@ Public Class frmMainMenu
             Else
                 sTitle = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
             End If
-            Me.Text = String.Format("{0}", sTitle)
+            Me.Text = sTitle
 
 
             InitExMainMenuVisibility()

@@ -102,17 +102,13 @@ Module mdlEncryption
     Public Function RSAEncrypt(ByVal strData As String) As String
 
         Try
-            Dim ByteConverter As New System.Text.ASCIIEncoding
             Dim byOriginal() As Byte
             Dim byEncrypted() As Byte
 
             byOriginal = ByteConverter.GetBytes(strData)
 
-            ' Use the module's instance of the RSA algorithm.
-            Dim RSA As System.Security.Cryptography.RSACryptoServiceProvider = mRSA
-
             ' Encrypt the original data without OAEP padding.
-            byEncrypted = RSA.Encrypt(byOriginal, False)
+            byEncrypted = mRSA.Encrypt(byOriginal, False)
 
             ' Convert the encrypted information into Base64 "text", which keeps every byte
             RSAEncrypt = Convert.ToBase64String(byEncrypted)
@@ -125,17 +121,13 @@ Module mdlEncryption
     Public Function RSADecrypt(ByVal strData As String) As String
 
         Try
-            Dim ByteConverter As New System.Text.ASCIIEncoding
             Dim byOriginal() As Byte
             Dim byDecrypted() As Byte
 
             byOriginal = Convert.FromBase64String(strData)
 
-            ' Use the module's instance of the RSA algorithm.
-            Dim RSA As System.Security.Cryptography.RSACryptoServiceProvider = mRSA
-
             ' Decrypt the original data without OAEP padding.
-            byDecrypted = RSA.Decrypt(byOriginal, False)
+            byDecrypted = mRSA.Decrypt(byOriginal, False)
 
             ' Convert the decrypted information into "text"
             RSADecrypt = ByteConverter.GetString(byDecrypted)

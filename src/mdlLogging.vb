@@ -3,23 +3,19 @@ Imports PhoneMonitoringBF
 Imports System.Configuration
 
 Module mdlLogging
-    Dim strCnn = System.Configuration.ConfigurationManager.AppSettings("ConnectionString")
 
     Sub LogErr(ByVal strDescription As String)
 
         Dim tx As New PhoneMonitoringBF.DeklaritTransaction
         Dim ds As New PhoneMonitoringBF.xErrorLoggingDataSet
         Dim xErrorLoggingDataAdapter As New xErrorLoggingDataAdapter
-        Dim blnResult As Boolean
 
         Try
             ds.xErrorLogging.AddxErrorLoggingRow(strDescription, Now, gUserID)
             xErrorLoggingDataAdapter.Update(ds)
             tx.Commit()
-            blnResult = True
 
         Catch ex As Exception
-            blnResult = False
         Finally
             ds.Dispose()
             tx.Dispose()

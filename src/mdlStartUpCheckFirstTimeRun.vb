@@ -7,7 +7,6 @@ Module mdlStartUpCheckFirstTimeRun
 
     Private frm As Form
     Private intResult As Windows.Forms.DialogResult
-    Private tempArr As String() = Nothing
     Private strText As String = ""
 
     Sub CheckFirstTimeRun(ByVal blnViewOnly As Boolean)

@@ -16,22 +16,22 @@ Public Class clsGeneralMethods
 
     Public Shared Function ReadImageToByteArray(ByVal strFileName As String) As Byte()
         Dim fs As System.IO.FileStream = Nothing
-        Dim Image1Bytes() As Byte
+        Dim bytImage() As Byte
         Try
             fs = New System.IO.FileStream(strFileName, FileMode.Open, FileAccess.Read)
             Dim fi As New FileInfo(strFileName)
             Dim numBytes As Integer = Convert.ToInt32(fi.Length)
             'read the bytes
 
-            ReDim Image1Bytes(numBytes - 1)
-            fs.Read(Image1Bytes, 0, numBytes)
+            ReDim bytImage(numBytes - 1)
+            fs.Read(bytImage, 0, numBytes)
 
         Catch ex As Exception
             MessageBox.Show("Error reading image to array :" & ex.Message)
         Finally
             If fs IsNot Nothing Then fs.Close()
         End Try
-        Return Image1Bytes
+        Return bytImage
     End Function
 
     '****************************************************************************'
@@ -39,12 +39,12 @@ Public Class clsGeneralMethods
     '****************************************************************************'
 
     Public Shared Function GetImageFromByteArray(ByVal bytePicture() As Byte) As System.Drawing.Image
-        Dim buf1 As Image
+        Dim imgResult As Image
         Dim mstream As MemoryStream
         Try
             mstream = New MemoryStream(bytePicture)
             ' Copied into a bitmap of its own, as an image read from a stream needs that stream open.
-            buf1 = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(mstream))
+            imgResult = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(mstream))
         Catch ex As Exception
             MessageBox.Show("GetImageFromByteArray :" & ex.Message)
         Finally
@@ -53,7 +53,7 @@ Public Class clsGeneralMethods
                 mstream.Dispose()
             End If
         End Try
-        Return buf1
+        Return imgResult
     End Function
 
     '****************************************************************************'

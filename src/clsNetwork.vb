@@ -20,13 +20,13 @@ Public Class clsNetwork
         Dim arrIP() As String
         arrIP = Split(strCurrentIP, ".")
 
-        Dim Lngx As Integer
+        Dim intHost As Integer
 
         If My.Computer.Network.Ping(strCurrentIP, 200) Then
 
-            For Lngx = 1 To 255
+            For intHost = 1 To 255
 
-                strCurrentIP = arrIP(0) & "." & arrIP(1) & "." & arrIP(2) & "." & Lngx
+                strCurrentIP = arrIP(0) & "." & arrIP(1) & "." & arrIP(2) & "." & intHost
 
                 If My.Computer.Network.Ping(strCurrentIP, 500) Then
 

@@ -26,15 +26,15 @@ Public Class frmReportCallPerformance
     End Sub
 
     Private Sub PopulateCompanyCombo()
-        Dim CompanyDT As New PhoneMonitoringBF.xCompaniesDataSet
+        Dim CompanyDS As New PhoneMonitoringBF.xCompaniesDataSet
         Dim CompanyTA As New xCompaniesDataAdapter
-        CompanyTA.Fill(CompanyDT)
+        CompanyTA.Fill(CompanyDS)
         Dim dTable As New DataTable
         dTable.Columns.Add("CompanyName", GetType(String))
         dTable.Columns.Add("CompanyID", GetType(String))
 
         Dim newrow As DataRow
-        For Each resultrow As DataRow In CompanyDT.Tables(0).Rows
+        For Each resultrow As DataRow In CompanyDS.Tables(0).Rows
             newrow = dTable.NewRow
             newrow("CompanyID") = resultrow("CompanyID")
             newrow("CompanyName") = resultrow("CompanyName")
